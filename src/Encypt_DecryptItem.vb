@@ -1,0 +1,89 @@
+Imports System.Threading
+Imports System.IO
+
+Public Class Encypt_DecryptItem
+    Public source As String
+    Public Direction As RjandelM_Encryption.CryptoAction
+    Public Password As String
+    Public type As String
+    Public up As updateStatusEncrypt
+    Public thread As Thread
+    Public Sub StartAction()
+        If type.ToLower.Trim = "file" Then
+            Dim ts As ThreadStart = New ThreadStart(AddressOf FileEncypt)
+            thread = New Thread(ts)
+            thread.IsBackground = True
+            thread.Start()
+        Else
+            Dim ts As ThreadStart = New ThreadStart(AddressOf FolderEncrypt)
+            thread = New Thread(ts)
+            thread.IsBackground = True
+            thread.Start()
+        End If
+
+    End Sub
+    Private Sub FileEncypt()
+        up.Invoke(Me, EncryptAction.TRANSFERRING)
+        Try
+            Dim e As New RjandelM_Encryption
+            Try
+                If Direction = RjandelM_Encryption.CryptoAction.ActionEncrypt Then
+
+                    e.EncryptOrDecryptFile(source, source + ".Encrypted", Direction, Password)
+
+                Else
+
+                    e.EncryptOrDecryptFile(source, source.Substring(0, source.LastIndexOf(".")), RjandelM_Encryption.CryptoAction.ActionDecrypt, Password)
+
+                End If
+            Catch ex As Exception
+                MessageBox.Show("Error occured during encrypting file", "Prominent Pro Backup", MessageBoxButtons.OK)
+            End Try
+
+            up.Invoke(Me, EncryptAction.COMPLETE)
+        Catch ex As Exception
+            up.Invoke(Me, EncryptAction.BakupERROR)
+        End Try
+    End Sub
+    Private Sub FolderEncrypt()
+        up.Invoke(Me, EncryptAction.TRANSFERRING)
+        Try
+            FolderEncryption_Decryption(source, Direction, Password)
+            up.Invoke(Me, EncryptAction.COMPLETE)
+        Catch ex As Exception
+            up.Invoke(Me, EncryptAction.BakupERROR)
+        End Try
+    End Sub
+    Private Function FolderEncryption_Decryption(ByVal folderName As String, ByVal Direction As RjandelM_Encryption.CryptoAction, ByVal Password As String) As Boolean
+        Dim strFolderDir As New DirectoryInfo(folderName)
+        For Each fl As FileInfo In strFolderDir.GetFiles()
+            If Direction = RjandelM_Encryption.CryptoAction.ActionEncrypt Then
+                If fl.FullName.EndsWith(".Encrypted") Then Continue For
+                Try
+                    Dim ob As New RjandelM_Encryption
+                    ob.EncryptOrDecryptFile(fl.FullName, fl.FullName + ".Encrypted", RjandelM_Encryption.CryptoAction.ActionEncrypt, Password)
+                Catch ex As Exception
+                End Try
+            Else
+                Dim ob As New RjandelM_Encryption
+                If fl.FullName.EndsWith(".Encrypted") = False Then
+                    Continue For
+                End If
+                Try
+
+                    Dim b As Boolean = ob.EncryptOrDecryptFile1(fl.FullName, fl.FullName.Substring(0, fl.FullName.LastIndexOf(".")), RjandelM_Encryption.CryptoAction.ActionDecrypt, Password)
+                    If Not b Then
+                        Exit Function
+                    End If
+                Catch ex As Exception
+
+                End Try
+
+            End If
+        Next fl
+        For Each subDir As DirectoryInfo In strFolderDir.GetDirectories()
+            FolderEncryption_Decryption(subDir.FullName, Direction, Password)
+        Next subDir
+    End Function
+
+End Class

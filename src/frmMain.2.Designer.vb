@@ -1,0 +1,57 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents pnlmain As System.Windows.Forms.Panel
+    Friend WithEvents btnLock As System.Windows.Forms.Button
+    Friend WithEvents btnEncyption As System.Windows.Forms.Button
+    Friend WithEvents btnBackup As System.Windows.Forms.Button
+    Friend WithEvents pnlBackup As System.Windows.Forms.Panel
+    Friend WithEvents pnlSetting As System.Windows.Forms.Panel
+    Friend WithEvents PnlHotSync As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents CmdAddSyncGrid As System.Windows.Forms.Button
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents CmdAddSync As System.Windows.Forms.Button
+    Friend WithEvents CmdDeleteSync As System.Windows.Forms.Button
+    Friend WithEvents ListViewhotsync As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Direction As System.Windows.Forms.ColumnHeader
+    Friend WithEvents iD As System.Windows.Forms.ColumnHeader
+    Friend WithEvents OptHotSync2 As System.Windows.Forms.RadioButton
+    Friend WithEvents optHotSync1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents HotSyncProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents CmdChooseDestSync As System.Windows.Forms.Button
+    Friend WithEvents CmdChooseSourceSync As System.Windows.Forms.Button
+    Friend WithEvents TxtSyncDEst As System.Windows.Forms.TextBox
+    Friend WithEvents TxtSyncSource As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents GrpSchedule As System.Windows.Forms.GroupBox
+    Friend WithEvents dtpHotSyncTime As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpHotSyncDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents radHotSyncScheduled As System.Windows.Forms.RadioButton
+    Friend WithEvents radHotSyncmanual As System.Windows.Forms.RadioButton
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnSettings As System.Windows.Forms.Button
+    Friend WithEvents btnHome As System.Windows.Forms.Button
+    Friend WithEvents pnlEncryption As System.Windows.Forms.Panel
+    Friend WithEvents pnlLock As System.Windows.Forms.Panel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlLockButton As System.Windows.Forms.Panel
+    Friend WithEvents btnDiskLock As System.Windows.Forms.Button
+    Friend WithEvents btnDiskUnlock As System.Windows.Forms.Button
+    Friend WithEvents pnlBackButton As System.Windows.Forms.Panel
+    Friend WithEvents btnQuickBackup As System.Windows.Forms.Button
+    Friend WithEvents btnAdvanceBackup As System.Windows.Forms.Button
+    Friend WithEvents btnHotSync As System.Windows.Forms.Button
+    Friend WithEvents pnlEncrptBtn As System.Windows.Forms.Panel
+    Friend WithEvents btnEncyptPanel As System.Windows.Forms.Button
+End Class
