@@ -126,7 +126,7 @@ Public Class BackupItem
 
         Try
             If Directory.Exists(Me.DestinationPath) = False Then Directory.CreateDirectory(Me.DestinationPath)
-            Dim dest As String = Me.DestinationPath + "\" + Me.SourcePath.Substring(Me.SourcePath.LastIndexOf("\"), Me.SourcePath.Length - Me.SourcePath.LastIndexOf("\"))
+            Dim dest As String = Me.DestinationPath + "\" + Me.SourcePath.Substring(Me.SourcePath.LastIndexOf(Path.DirectorySeparatorChar), Me.SourcePath.Length - Me.SourcePath.LastIndexOf(Path.DirectorySeparatorChar))
             If Directory.Exists(dest) = False Then Directory.CreateDirectory(dest)
             delegateUpdateStatus.Invoke(Me, BackupStatus.TRANSFERRING)
             My.Computer.FileSystem.CopyDirectory(Me.SourcePath, dest, True)

@@ -41,7 +41,7 @@ Public up As UpdateQuickStatus
             If Directory.Exists(CompleteDestination) = False Then
                 Directory.CreateDirectory(CompleteDestination)
             End If
-            CompleteDestination = CompleteDestination & "\" & SourcePath.Substring(SourcePath.LastIndexOf("\"), SourcePath.Length - SourcePath.LastIndexOf("\"))
+            CompleteDestination = CompleteDestination & "\" & SourcePath.Substring(SourcePath.LastIndexOf(Path.DirectorySeparatorChar), SourcePath.Length - SourcePath.LastIndexOf(Path.DirectorySeparatorChar))
 
 
             up.Invoke(Me, SyncStatus.TRANSFERRING)
@@ -67,7 +67,7 @@ Public up As UpdateQuickStatus
             End If
 
             Dim CompleteDestination As String
-            CompleteDestination = DestinationPath & "\" & TaskName & SourcePath.Substring(SourcePath.LastIndexOf("\"), SourcePath.Length - SourcePath.LastIndexOf("\"))
+            CompleteDestination = DestinationPath & "\" & TaskName & SourcePath.Substring(SourcePath.LastIndexOf(Path.DirectorySeparatorChar), SourcePath.Length - SourcePath.LastIndexOf(Path.DirectorySeparatorChar))
             If Directory.Exists(CompleteDestination) = False Then
                 Directory.CreateDirectory(CompleteDestination)
             End If

@@ -249,6 +249,28 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Receives Encypt_DecryptItem status for both confirm handlers: TRANSFERRING shows the bar and
+    ''' label of the running direction, COMPLETE or BakupERROR hides them and tells the user.
+    ''' </summary>
+    Private Sub UpdateProgressEncrypt(ByVal item As Encypt_DecryptItem, ByVal status As EncryptAction)
+        Dim pg As ProgressBar = pgEncryption
+        Dim lbl As Label = lblEncrypt
+        Dim work As String = "Encryption"
+        If item.Direction = RjandelM_Encryption.CryptoAction.ActionDecrypt Then
+            pg = pgDecrypt
+            lbl = lblDecrypt
+            work = "Decryption"
+        End If
+        pg.Visible = (status = EncryptAction.TRANSFERRING)
+        lbl.Visible = pg.Visible
+        If status = EncryptAction.COMPLETE Then
+            MessageBox.Show(work & " completed", "Corvale Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        ElseIf status = EncryptAction.BakupERROR Then
+            MessageBox.Show("Error during " & work.ToLower, "Corvale Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' This handler and the next are identical. Switching the radio buttons raises CheckedChanged
     ''' on both, and either one keeps GrpSchedule enabled only for scheduled jobs.
     ''' </summary>
@@ -327,10 +349,10 @@ Partial Public Class frmMain
             SchTime = ""
         ElseIf radHotSyncScheduled.Checked = True Then
             Action = "Scheduled"
-            ' For a 2:30 PM pick, TimeOfDay.ToString gives "14:30:00", plus a seven-digit fraction
-            ' when the picker value carries sub-second ticks.
+            ' Stored as "H:mm:ss" with no leading zero on the hour, e.g. "9:05:00" for 9:05 AM, so
+            ' that tnrHotSync_Tick, cutting the seconds, gets the "H:mm" form it builds for now.
             schDate = dtpHotSyncDate.Value.Date.ToShortDateString
-            SchTime = dtpHotSyncTime.Value.TimeOfDay.ToString
+            SchTime = dtpHotSyncTime.Value.TimeOfDay.ToString("h\:mm\:ss")
 
             ' Today's date needs a time later than now. Any future date accepts any time, and a
             ' past date is refused.
@@ -513,7 +535,7 @@ Partial Public Class frmMain
             obj._source = ListViewhotsync.SelectedItems(0).SubItems(0).Text
             obj._Destination = ListViewhotsync.SelectedItems(0).SubItems(1).Text
             obj._id = CInt(ListViewhotsync.SelectedItems(0).SubItems(3).Text)
-            obj._Direction() = ListViewhotsync.SelectedItems(0).SubItems(2).Text
+            obj._Direction = ListViewhotsync.SelectedItems(0).SubItems(2).Text
             obj._action = ListViewhotsync.SelectedItems(0).SubItems(4).Text
             obj._HotSyncDate = ListViewhotsync.SelectedItems(0).SubItems(5).Text
             obj._HotSyncTime = ListViewhotsync.SelectedItems(0).SubItems(6).Text

@@ -25,12 +25,13 @@ Partial Public Class frmMain
             If dshotsync.Tables(0).Rows.Count > 0 Then
                 Dim i As Integer = 0
                 For i = 0 To dshotsync.Tables(0).Rows.Count - 1
-                    If dshotsync.Tables(0).Rows(i).Item(4).ToString.Trim.ToLower = "scheduled" Then
+                    If dshotsync.Tables(0).Rows(i).Item(3).ToString.Trim.ToLower = "scheduled" Then
                         Dim sdate As String = dshotsync.Tables(0).Rows(i).Item(4).ToString
                         Dim stime As String = dshotsync.Tables(0).Rows(i).Item(5).ToString
                         Dim asgntime As String
                         ' Builds the current time as "H:mm" with no leading zero on the hour, e.g.
-                        ' 9:05 gives "9:05" and 14:30 gives "14:30", the same shape CmdAdd stores.
+                        ' 9:05 gives "9:05" and 14:30 gives "14:30", the shape CmdAddSyncGrid_Click
+                        ' stores once its seconds are cut below.
                         Dim hrs As String = DateTime.Now.TimeOfDay.Hours.ToString
                         If DateTime.Now.TimeOfDay.Minutes < 10 Then
                             hrs = hrs & ":0" & DateTime.Now.TimeOfDay.Minutes.ToString
@@ -139,13 +140,13 @@ Partial Public Class frmMain
             MessageBox.Show("You have select same location as source and destination" & vbNewLine & "Please choose different", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         ElseIf File.Exists(SourcePath) Then
-            Dim destcheck As String = SourcePath.Substring(0, SourcePath.LastIndexOf("\"))
+            Dim destcheck As String = SourcePath.Substring(0, SourcePath.LastIndexOf(Path.DirectorySeparatorChar))
             If destcheck = DestinationPath Then
                 MessageBox.Show("You have selected same Location!please select different", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
         Else
-            Dim destcheck As String = SourcePath.Substring(0, SourcePath.LastIndexOf("\"))
+            Dim destcheck As String = SourcePath.Substring(0, SourcePath.LastIndexOf(Path.DirectorySeparatorChar))
             If destcheck = DestinationPath Then
                 MessageBox.Show("You have selected same Location!please select different", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
@@ -287,6 +288,89 @@ Partial Public Class frmMain
             FillTask()
             MessageBox.Show("Sucessfully deleted", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs the job selected in ListViewBackup now, from its source, destination and ID (sub-item 4).
+    ''' </summary>
+    Private Sub CmdBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBack.Click
+        If ListViewBackup.SelectedItems.Count <= 0 Then
+            MessageBox.Show("Please select a job to backup", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        With ListViewBackup.SelectedItems(0)
+            StartBackupJob(.Text, .SubItems(1).Text, CInt(.SubItems(4).Text))
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Starts a BackupItem on its own thread, reporting to UpdateAdvanceBackup.
+    ''' </summary>
+    Private Sub StartBackupJob(ByVal source As String, ByVal destination As String, ByVal id As Integer)
+        Dim job As New BackupItem
+        job.SourcePath = source
+        job.DestinationPath = destination
+        job.slno = id
+        job.delegateUpdateStatus = AddressOf UpdateAdvanceBackup
+        pgAdvancebackup.Visible = True
+        lblAdvacneBackup.Visible = True
+        job.Startbackup()
+    End Sub
+
+    ''' <summary>
+    ''' Receives BackupItem status: TRANSFERRING keeps the label and marquee visible, while COMPLETE
+    ''' or BakupERROR hides them and tells the user the outcome.
+    ''' </summary>
+    Private Sub UpdateAdvanceBackup(ByVal item As BackupItem, ByVal status As BackupStatus)
+        pgAdvancebackup.Visible = (status = BackupStatus.TRANSFERRING)
+        lblAdvacneBackup.Visible = pgAdvancebackup.Visible
+        If status = BackupStatus.COMPLETE Then
+            MessageBox.Show("Backup completed", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        ElseIf status = BackupStatus.BakupERROR Then
+            MessageBox.Show("Error during backup", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Once a minute starts each active job whose run date is today and whose run time, in the
+    ''' "H:mm" form CmdAdd stores, is now; a recurring job then gets its next run date.
+    ''' </summary>
+    Private Sub tmrAdvancebackup_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrAdvancebackup.Tick
+        tmrAdvancebackup.Interval = 60000
+        If dsTask.Tables.Count = 0 Then Exit Sub
+        Dim hrs As String = DateTime.Now.Hour.ToString & ":" & DateTime.Now.Minute.ToString("00")
+        Dim due As New List(Of DataRow)
+        For Each row As DataRow In dsTask.Tables(0).Rows
+            If row.Item("Rundate").ToString <> "" AndAlso DateTime.Now.Date = CDate(row.Item("Rundate")) AndAlso row.Item("Runtime").ToString = hrs Then
+                due.Add(row)
+            End If
+        Next
+        For Each row As DataRow In due
+            StartBackupJob(row.Item(0).ToString, row.Item(1).ToString, CInt(row.Item("ID")))
+            Dim nextRun As String = ""
+            Select Case row.Item("FrequncyType").ToString
+                Case "Daily"
+                    nextRun = DateTime.Now.Date.AddDays(1)
+                Case "Week"
+                    nextRun = DateTime.Now.Date.AddDays(7)
+                Case "Month"
+                    nextRun = DateTime.Now.Date.AddMonths(1)
+                Case "SelDay"
+                    nextRun = DateTime.Now.Date.AddDays(CInt(row.Item("AfterDay")))
+            End Select
+            If nextRun <> "" Then
+                Dim cmd As New SQLiteCommand("update tbl_Backup set Rundate=@Rundate where ID=@ID", cn)
+                cmd.Parameters.AddWithValue("@Rundate", nextRun)
+                cmd.Parameters.AddWithValue("@ID", CInt(row.Item("ID")))
+                Try
+                    If cn.State = ConnectionState.Closed Then cn.Open()
+                    cmd.ExecuteNonQuery()
+                Finally
+                    If cn.State = ConnectionState.Open Then cn.Close()
+                End Try
+            End If
+        Next
+        If due.Count > 0 Then FillTask()
     End Sub
 
     ''' <summary>

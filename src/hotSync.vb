@@ -51,12 +51,12 @@ Public Class hotSync
             If dec And Not desc Then
                 ' Destination is a drive root and source is not, so the source folder's name is
                 ' appended below. For example "C:\Data" to "E:\" syncs into "E:\Data".
-                sas = src.Substring(src.LastIndexOf("\") + 1, src.Length - src.LastIndexOf("\") - 1)
+                sas = src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
 
             Else
                 ' Compares the last path segments. For a drive root that segment is empty, because
                 ' its last backslash is its final character.
-                If src.Substring(src.LastIndexOf("\") + 1, src.Length - src.LastIndexOf("\") - 1) <> dst.Substring(dst.LastIndexOf("\") + 1, dst.Length - dst.LastIndexOf("\") - 1) Then
+                If src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1) <> dst.Substring(dst.LastIndexOf(Path.DirectorySeparatorChar) + 1, dst.Length - dst.LastIndexOf(Path.DirectorySeparatorChar) - 1) Then
                     If _Direction = "BiDirection" Then
                         ' BiDirection with differently named folders goes through Bisync, which
                         ' nests each folder inside the other, so no name is appended here.
@@ -65,7 +65,7 @@ Public Class hotSync
                         ' UniDirection with different names copies into a subfolder named after
                         ' the source. For example "C:\Data" to "D:\Backup" becomes
                         ' "D:\Backup\Data".
-                        sas = src.Substring(src.LastIndexOf("\") + 1, src.Length - src.LastIndexOf("\") - 1)
+                        sas = src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
                     End If
                 Else
                     If desc And dec Then
@@ -73,7 +73,7 @@ Public Class hotSync
                         ' the folders are used as given.
                         sas = ""
                     Else
-                        If src.Substring(src.LastIndexOf("\") + 1, src.Length - src.LastIndexOf("\") - 1) = dst.Substring(dst.LastIndexOf("\") + 1, dst.Length - dst.LastIndexOf("\") - 1) Then
+                        If src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1) = dst.Substring(dst.LastIndexOf(Path.DirectorySeparatorChar) + 1, dst.Length - dst.LastIndexOf(Path.DirectorySeparatorChar) - 1) Then
                             ' Same folder name on both sides, for example "C:\Data" and "D:\Data",
                             ' so BiDirection later merges them directly with sync1.
                             yes = False
@@ -81,7 +81,7 @@ Public Class hotSync
                         Else
 
 
-                            sas = src.Substring(src.LastIndexOf("\") + 1, src.Length - src.LastIndexOf("\") - 1)
+                            sas = src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
                         End If
 
                     End If
@@ -308,7 +308,7 @@ Public Class hotSync
 
 
             Dim ab As String
-            ab = Src.Substring(Src.LastIndexOf("\") + 1, Src.Length - Src.LastIndexOf("\") - 1)
+            ab = Src.Substring(Src.LastIndexOf(Path.DirectorySeparatorChar) + 1, Src.Length - Src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
             Dst = Dst + System.IO.Path.DirectorySeparatorChar
             Dst = Dst + ab + System.IO.Path.DirectorySeparatorChar
 
@@ -469,8 +469,8 @@ Public Class hotSync
             Dim sas, das As String
             d = dstdir1.FullName
             s = srcDir1.FullName
-            sas = s.Substring(s.LastIndexOf("\") + 1, s.Length - s.LastIndexOf("\") - 1)
-            das = d.Substring(d.LastIndexOf("\") + 1, d.Length - d.LastIndexOf("\") - 1)
+            sas = s.Substring(s.LastIndexOf(Path.DirectorySeparatorChar) + 1, s.Length - s.LastIndexOf(Path.DirectorySeparatorChar) - 1)
+            das = d.Substring(d.LastIndexOf(Path.DirectorySeparatorChar) + 1, d.Length - d.LastIndexOf(Path.DirectorySeparatorChar) - 1)
             Dim dda As DirectoryInfo = New DirectoryInfo(s)
             it = New DirectoryInfo(d + "\" + sas)
 
@@ -623,7 +623,7 @@ Public Class hotSync
                             ' The trailing separator makes CopyDir2 use src unchanged, so the
                             ' contents of a destination-only folder are copied straight into src,
                             ' not into a subfolder of the same name.
-                            CopyDir2(CType(dstItemPair.Value, DirectoryInfo).FullName, src + "\")
+                            CopyDir2(CType(dstItemPair.Value, DirectoryInfo).FullName, src + Path.DirectorySeparatorChar)
                         End If
                     End If
                 Loop
