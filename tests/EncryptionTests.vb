@@ -1,0 +1,80 @@
+''' <summary>Encrypting and decrypting a folder or a file from the encryption panels; the lock file's password encoding.</summary>
+Public Class EncryptionTests
+    Implements IDisposable
+    Private ReadOnly ui As New Ui
+    Private ReadOnly main As frmMain = OpenMain()
+    Private ReadOnly folder As String = ScratchFolder()
+
+    Private Sub Encrypt(ByVal target As String, ByVal password As String)
+        main.btnEncyption.PerformClick()
+        main.expEncryptTree.SelectedItem = New ExplorerControls.CShItem(folder)
+        If IO.File.Exists(target) Then SelectRow(main.expEncryptLV, target)
+        main.txtEncryptPass.Text = password
+        main.txtEncryptConPass.Text = password
+        ui.Messages.Clear()
+        main.btnEncryptConfirm.PerformClick()
+        ui.WaitForMessage("Encryption completed")
+        Assert.False(main.pgEncryption.Visible)
+    End Sub
+
+    Private Sub Decrypt(ByVal target As String, ByVal password As String)
+        main.btnDecyptpanel.PerformClick()
+        main.expDecryptTree.SelectedItem = New ExplorerControls.CShItem(folder)
+        If IO.File.Exists(target) Then SelectRow(main.expDecryptLV, target)
+        main.txtDecryptPass.Text = password
+        main.txtDecryptConPass.Text = password
+        ui.Messages.Clear()
+        main.btnDecryptConfirm.PerformClick()
+        ui.WaitForMessage("Decryption completed")
+        Assert.False(main.pgDecrypt.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub FolderWithTwoFilesComesBackTheSame()
+        Dim a = MakeFile(Path.Combine(folder, "a.txt"), "first file")
+        Dim b = MakeFile(Path.Combine(folder, "sub", "b.bin"), New String("x"c, 5000))
+        Encrypt(folder, "secret")
+        Assert.False(IO.File.Exists(a) OrElse IO.File.Exists(b))
+        Assert.NotEqual("first file", IO.File.ReadAllText(a & ".Encrypted"))
+        Decrypt(folder, "secret")
+        Assert.Equal("first file", IO.File.ReadAllText(a))
+        Assert.Equal(New String("x"c, 5000), IO.File.ReadAllText(b))
+        Assert.Empty(Directory.GetFiles(folder, "*.Encrypted", SearchOption.AllDirectories))
+    End Sub
+
+    <Fact>
+    Public Sub SingleFileComesBackTheSame()
+        Dim a = MakeFile(Path.Combine(folder, "a.txt"), "only this one")
+        Dim other = MakeFile(Path.Combine(folder, "other.txt"), "left alone")
+        Encrypt(a, "secret")
+        Assert.True(IO.File.Exists(a & ".Encrypted"))
+        Assert.False(IO.File.Exists(a))
+        Assert.True(IO.File.Exists(other))
+        Decrypt(a & ".Encrypted", "secret")
+        Assert.Equal("only this one", IO.File.ReadAllText(a))
+        Assert.False(IO.File.Exists(a & ".Encrypted"))
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordLeavesTheEncryptedFile()
+        Dim a = MakeFile(Path.Combine(folder, "a.txt"), "guarded")
+        Encrypt(a, "secret")
+        Decrypt(a & ".Encrypted", "wrong-one")
+        Assert.True(ui.Said("correctpassword"))
+        Assert.True(IO.File.Exists(a & ".Encrypted"))
+        Assert.False(IO.File.Exists(a))
+    End Sub
+
+    <Fact>
+    Public Sub LockFilePasswordEncodingRoundTrips()
+        Dim encoded As String = Encryption_decrypt.encryption("p@ss w0rd!")
+        Assert.NotEqual("p@ss w0rd!", encoded)
+        Encryption_decrypt.decryption(encoded)
+        Assert.Equal("p@ss w0rd!", Encryption_decrypt.globalfinal)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        main.Dispose()
+        ui.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,124 @@
+Imports System.Data.SQLite
+Imports System.Linq
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Answers the program's message boxes (recording their text) and closes its other modal windows
+''' (recording their type) while a test pumps the UI thread, as a user would click them away.
+''' </summary>
+Public Class Ui
+    Implements IDisposable
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Closed As New List(Of String)
+    Public Answer As DialogResult = DialogResult.Yes
+    Private ReadOnly clicker As New System.Windows.Forms.Timer With {.Interval = 50}
+
+    Public Sub New()
+        AddHandler clicker.Tick, AddressOf Answering
+        clicker.Start()
+    End Sub
+
+    Private Sub Answering(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                SyncLock Messages
+                    Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                End SyncLock
+                f.DialogResult = Answer
+            ElseIf f.Modal Then
+                Closed.Add(f.GetType().Name)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Function Said(ByVal text As String) As Boolean
+        SyncLock Messages
+            Return Messages.Any(Function(m) m.Contains(text))
+        End SyncLock
+    End Function
+
+    ''' <summary>Pumps the UI thread until the condition holds; fails after 30 seconds.</summary>
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), ByVal what As String)
+        Dim deadline As Date = Date.Now.AddSeconds(30)
+        Do Until condition()
+            If Date.Now > deadline Then Throw New TimeoutException(what & "; boxes: " & String.Join(" | ", Messages))
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
+    Public Sub WaitForMessage(ByVal text As String)
+        WaitFor(Function() Said(text), "no message '" & text & "'")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        clicker.Stop()
+        clicker.Dispose()
+    End Sub
+End Class
+
+''' <summary>A fresh copy of the shipped database, a scratch folder, and the main window as LoadMain opens it.</summary>
+Public Module Fixture
+    Public Function FreshDatabase() As String
+        Dim file As String = Path.Combine(Path.GetTempPath(), "probackup-" & Guid.NewGuid().ToString("N") & ".db3")
+        IO.File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App_data", "ProBackup.db3"), file)
+        Pro_Backup.Globals.connectionString = "Data Source=" & file
+        Return file
+    End Function
+
+    Public Function Query(ByVal sql As String, ParamArray values() As Object) As Object
+        Using connection As New SQLiteConnection(Pro_Backup.Globals.connectionString)
+            connection.Open()
+            Using cmd As New SQLiteCommand(sql, connection)
+                For i As Integer = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, values(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    Public Function ScratchFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "probackup-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    Public Function MakeFile(ByVal file As String, ByVal text As String) As String
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        IO.File.WriteAllText(file, text)
+        Return file
+    End Function
+
+    ''' <summary>Creates and shows frmMain as LoadMain does; its minute timers are left to the tests.</summary>
+    Public Function OpenMain() As frmMain
+        FreshDatabase()
+        frmmain1 = New frmMain
+        frmmain1.Show()
+        frmmain1.tnrHotSync.Enabled = False
+        frmmain1.tmrAdvancebackup.Enabled = False
+        Return frmmain1
+    End Function
+
+    ''' <summary>Calls a handler the form wires to a timer or message, as that event would.</summary>
+    Public Sub Raise(ByVal form As Object, ByVal handler As String)
+        form.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(form, New Object() {form, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Waits out the last seconds of a minute so that a job set for now is still due when its tick runs.</summary>
+    Public Sub AvoidMinuteTurn()
+        If Date.Now.Second >= 55 Then Thread.Sleep((61 - Date.Now.Second) * 1000)
+    End Sub
+
+    ''' <summary>Selects the explorer list's row for a path, as a click on it does.</summary>
+    Public Function SelectRow(ByVal list As ListView, ByVal fullPath As String) As ListViewItem
+        Dim item As ListViewItem = list.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(5).Text = fullPath)
+        item.Selected = True
+        item.Focused = True
+        Return item
+    End Function
+End Module
