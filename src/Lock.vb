@@ -6,8 +6,8 @@ Imports System.IO
 ''' With encryption every moved file is also encrypted with the password.
 ''' </summary>
 Public Class Lock
-    Private Const LOCK_NAME As String = "~~bp~~"
-    Private Const LOCK_SUFFIX As String = ".{645FF040-5081-101B-9F08-00AA002F954E}"
+    Friend Const LOCK_NAME As String = "~~bp~~"
+    Friend Const LOCK_SUFFIX As String = ".{645FF040-5081-101B-9F08-00AA002F954E}"
 
     Public Function LockDisk(ByVal driveLetter As String, ByVal password As String) As Boolean
         Try
@@ -38,7 +38,7 @@ Public Class Lock
         End Try
     End Function
 
-    Private Function DriveRoot(ByVal driveLetter As String) As String
+    Friend Shared Function DriveRoot(ByVal driveLetter As String) As String
         Return driveLetter & ":\"
     End Function
 

@@ -5,9 +5,6 @@ Imports System.IO
 ''' removes pF and the lock folder.
 ''' </summary>
 Public Class Unlock
-    Private Const LOCK_NAME As String = "~~bp~~"
-    Private Const LOCK_SUFFIX As String = ".{645FF040-5081-101B-9F08-00AA002F954E}"
-
     Public Function UnLockDisk(ByVal driveLetter As String) As Boolean
         Try
             Dim lockFolder As String = FindLockFolder(driveLetter)
@@ -42,21 +39,17 @@ Public Class Unlock
         End Try
     End Function
 
-    Private Function DriveRoot(ByVal driveLetter As String) As String
-        Return driveLetter & ":\"
-    End Function
-
     ''' <summary>
     ''' The folder that holds pF\p, searched in the unlock handler's order; "" when none.
     ''' </summary>
     Private Function FindLockFolder(ByVal driveLetter As String) As String
-        Dim root As String = DriveRoot(driveLetter)
+        Dim root As String = Lock.DriveRoot(driveLetter)
         Dim places() As String = { _
-            root & "recycler" & LOCK_SUFFIX & "\" & LOCK_NAME & LOCK_SUFFIX, _
-            root & LOCK_NAME & LOCK_SUFFIX, _
-            root & "recycler\" & LOCK_NAME, _
-            root & LOCK_NAME, _
-            root & "recycler\" & LOCK_NAME & LOCK_SUFFIX}
+            root & "recycler" & Lock.LOCK_SUFFIX & "\" & Lock.LOCK_NAME & Lock.LOCK_SUFFIX, _
+            root & Lock.LOCK_NAME & Lock.LOCK_SUFFIX, _
+            root & "recycler\" & Lock.LOCK_NAME, _
+            root & Lock.LOCK_NAME, _
+            root & "recycler\" & Lock.LOCK_NAME & Lock.LOCK_SUFFIX}
         For Each place As String In places
             If File.Exists(place & "\pF\p") Then Return place
         Next place
@@ -68,7 +61,7 @@ Public Class Unlock
     ''' (then empty) lock folder.
     ''' </summary>
     Private Function MoveBack(ByVal driveLetter As String, ByVal lockFolder As String) As Boolean
-        Dim root As String = DriveRoot(driveLetter)
+        Dim root As String = Lock.DriveRoot(driveLetter)
         For Each fsi As FileSystemInfo In New DirectoryInfo(lockFolder).GetFileSystemInfos()
             If fsi.Name.ToLower = "pf" Then Continue For
             Dim target As String = root & fsi.Name

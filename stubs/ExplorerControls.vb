@@ -351,22 +351,18 @@ Namespace ExplorerControls
 
         ''' <summary>Sub-folders sorted by name, hidden ones only if asked; none if the folder can't be read.</summary>
         Friend Shared Function Folders(ByVal folder As String, ByVal showHidden As Boolean) As List(Of DirectoryInfo)
-            Dim list As New List(Of DirectoryInfo)
-            Try
-                For Each d As DirectoryInfo In New DirectoryInfo(folder).GetDirectories()
-                    If showHidden OrElse (d.Attributes And FileAttributes.Hidden) = 0 Then list.Add(d)
-                Next
-            Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
-            End Try
-            list.Sort(Function(a, b) String.Compare(a.Name, b.Name, StringComparison.CurrentCultureIgnoreCase))
-            Return list
+            Return Entries(Of DirectoryInfo)(folder, showHidden)
         End Function
 
         Private Shared Function Files(ByVal folder As String, ByVal showHidden As Boolean) As List(Of FileInfo)
-            Dim list As New List(Of FileInfo)
+            Return Entries(Of FileInfo)(folder, showHidden)
+        End Function
+
+        Private Shared Function Entries(Of T As FileSystemInfo)(ByVal folder As String, ByVal showHidden As Boolean) As List(Of T)
+            Dim list As New List(Of T)
             Try
-                For Each f As FileInfo In New DirectoryInfo(folder).GetFiles()
-                    If showHidden OrElse (f.Attributes And FileAttributes.Hidden) = 0 Then list.Add(f)
+                For Each e As FileSystemInfo In New DirectoryInfo(folder).GetFileSystemInfos()
+                    If TypeOf e Is T AndAlso (showHidden OrElse (e.Attributes And FileAttributes.Hidden) = 0) Then list.Add(CType(e, T))
                 Next
             Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
             End Try

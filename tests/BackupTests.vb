@@ -1,8 +1,6 @@
 ''' <summary>Quick backup, and the advance backup's saved jobs: add, list, delete, run now and on schedule.</summary>
 Public Class BackupTests
-    Implements IDisposable
-    Private ReadOnly ui As New Ui
-    Private ReadOnly main As frmMain = OpenMain()
+    Inherits MainWindowTest
     Private ReadOnly root As String = ScratchFolder()
     Private ReadOnly source As String = Path.Combine(root, "Data")
     Private ReadOnly destination As String = Path.Combine(root, "Backup")
@@ -87,6 +85,25 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub EachFrequencyMovesToItsNextDateAndASelectedDateStays()
+        AvoidMinuteTurn()
+        Dim now As String = Date.Now.Hour & ":" & Date.Now.ToString("mm")
+        Dim jobs = {("Week", "", Date.Today.AddDays(7)), ("Month", "", Date.Today.AddMonths(1)),
+                    ("SelDay", "3", Date.Today.AddDays(3)), ("Selected Date", "", Date.Today)}
+        For i As Integer = 0 To jobs.Length - 1
+            Query("insert into tbl_Backup values(@p0,@p1,@p2,'','','',@p3,'',@p4,@p5,'Y',@p6)", source,
+                  Path.Combine(destination, CStr(i)), jobs(i).Item1, jobs(i).Item2, CStr(Date.Today), now, i + 1)
+        Next
+        Run(main, "FillTask")
+        Raise(main, "tmrAdvancebackup_Tick")
+        ui.WaitFor(Function() ui.Messages.Count = jobs.Length, "not every due job ran")
+        Assert.All(ui.Messages, Sub(m) Assert.Equal("Backup completed", m))
+        For i As Integer = 0 To jobs.Length - 1
+            Assert.Equal(CStr(jobs(i).Item3), Query("select Rundate from tbl_Backup where ID=@p0", i + 1))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub AJobDueNowRunsOnTheTickAndMovesToItsNextDate()
         AvoidMinuteTurn()
         AddDailyJob()
@@ -96,10 +113,5 @@ Public Class BackupTests
         Assert.Equal(CStr(Date.Today.AddDays(1)), Query("select Rundate from tbl_Backup where ID=1"))
         Assert.Equal(CStr(Date.Today.AddDays(1)), main.ListViewBackup.Items(0).SubItems(2).Text)
         Assert.Equal(60000, main.tmrAdvancebackup.Interval)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        main.Dispose()
-        ui.Dispose()
     End Sub
 End Class

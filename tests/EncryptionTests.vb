@@ -1,8 +1,6 @@
 ''' <summary>Encrypting and decrypting a folder or a file from the encryption panels; the lock file's password encoding.</summary>
 Public Class EncryptionTests
-    Implements IDisposable
-    Private ReadOnly ui As New Ui
-    Private ReadOnly main As frmMain = OpenMain()
+    Inherits MainWindowTest
     Private ReadOnly folder As String = ScratchFolder()
 
     Private Sub Encrypt(ByVal target As String, ByVal password As String)
@@ -66,15 +64,32 @@ Public Class EncryptionTests
     End Sub
 
     <Fact>
+    Public Sub PasswordRulesAndTheConfirmationStopBeforeAnythingChanges()
+        Dim a = MakeFile(Path.Combine(folder, "a.txt"), "kept")
+        main.btnEncyption.PerformClick()
+        main.expEncryptTree.SelectedItem = New ExplorerControls.CShItem(folder)
+        For Each c In {("abc", "abd", "Please provide password and confirm password same"),
+                       ("", "", "Please provide password!Blank password is not allowed"),
+                       ("ab", "ab", "Please provide password atleast three character long")}
+            main.txtEncryptPass.Text = c.Item1
+            main.txtEncryptConPass.Text = c.Item2
+            ui.Messages.Clear()
+            main.btnEncryptConfirm.PerformClick()
+            Assert.Equal(c.Item3, Assert.Single(ui.Messages))
+        Next
+        main.txtEncryptPass.Text = "secret"
+        main.txtEncryptConPass.Text = "secret"
+        ui.Answer = DialogResult.No
+        main.btnEncryptConfirm.PerformClick()
+        Assert.Equal("kept", IO.File.ReadAllText(a))
+        Assert.False(main.pgEncryption.Visible)
+    End Sub
+
+    <Fact>
     Public Sub LockFilePasswordEncodingRoundTrips()
         Dim encoded As String = Encryption_decrypt.encryption("p@ss w0rd!")
         Assert.NotEqual("p@ss w0rd!", encoded)
         Encryption_decrypt.decryption(encoded)
         Assert.Equal("p@ss w0rd!", Encryption_decrypt.globalfinal)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        main.Dispose()
-        ui.Dispose()
     End Sub
 End Class

@@ -1,8 +1,6 @@
 ''' <summary>Hot sync jobs: add, list, delete, run one way and both ways, and the scheduled run.</summary>
 Public Class HotSyncTests
-    Implements IDisposable
-    Private ReadOnly ui As New Ui
-    Private ReadOnly main As frmMain = OpenMain()
+    Inherits MainWindowTest
     Private ReadOnly root As String = ScratchFolder()
     Private ReadOnly source As String = Path.Combine(root, "a", "Data")
 
@@ -34,6 +32,14 @@ Public Class HotSyncTests
         main.CmdAddSyncGrid.PerformClick()
         Assert.Equal("Please select source and destination first", Assert.Single(ui.Messages))
         ui.Messages.Clear()
+        main.TxtSyncSource.Text = source
+        main.TxtSyncDEst.Text = root
+        main.radHotSyncScheduled.Checked = True
+        main.dtpHotSyncDate.Value = Date.Today.AddDays(-1)
+        main.CmdAddSyncGrid.PerformClick()
+        Assert.Equal("Please choose valid date", Assert.Single(ui.Messages))
+        ui.Messages.Clear()
+        main.radHotSyncmanual.Checked = True
         AddJob(Path.Combine(root, "b"), False)
         Dim job = Assert.Single(main.ListViewhotsync.Items.Cast(Of ListViewItem)())
         Assert.Equal({source, Path.Combine(root, "b"), "UniDirection", "1", "Manual"}, job.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(5).Select(Function(s) s.Text).ToArray())
@@ -41,6 +47,19 @@ Public Class HotSyncTests
         main.CmdDeleteSync.PerformClick()
         Assert.Equal("Successfully removed from hot sync list", Assert.Single(ui.Messages))
         Assert.Empty(main.ListViewhotsync.Items)
+    End Sub
+
+    <Fact>
+    Public Sub RunNowNeedsASelectionAndAnExistingSource()
+        main.CmdAddSync.PerformClick()
+        Assert.Equal("You have not selected any record", Assert.Single(ui.Messages))
+        ui.Messages.Clear()
+        AddJob(root, False)
+        Directory.Delete(source, True)
+        main.ListViewhotsync.Items(0).Selected = True
+        main.CmdAddSync.PerformClick()
+        Assert.Equal("Source was not found", Assert.Single(ui.Messages))
+        Assert.False(main.HotSyncProgressBar.Visible)
     End Sub
 
     <Fact>
@@ -79,10 +98,5 @@ Public Class HotSyncTests
         ui.WaitFor(Function() main.ListViewhotsync.Items.Count = 0, "the scheduled job did not run")
         Assert.Equal("new", IO.File.ReadAllText(Path.Combine(root, "b", "Data", "new.txt")))
         Assert.Equal("N", Query("select status from tbl_hotsync"))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        main.Dispose()
-        ui.Dispose()
     End Sub
 End Class

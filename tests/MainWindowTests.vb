@@ -3,9 +3,7 @@ Imports System.Runtime.InteropServices
 
 ''' <summary>The main window's panels, and how Windows' messages show and hide it.</summary>
 Public Class MainWindowTests
-    Implements IDisposable
-    Private ReadOnly ui As New Ui
-    Private ReadOnly main As frmMain = OpenMain()
+    Inherits MainWindowTest
 
     <Fact>
     Public Sub HeaderAndSideButtonsShowTheirPanels()
@@ -61,10 +59,5 @@ Public Class MainWindowTests
             Marshal.FreeHGlobal(disk)
         End Try
         Assert.Empty(ui.Messages)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        main.Dispose()
-        ui.Dispose()
     End Sub
 End Class

@@ -61,6 +61,18 @@ Public Class Ui
     End Sub
 End Class
 
+''' <summary>A test of a main-window job: the clicker and the main window, opened as LoadMain does.</summary>
+Public MustInherit Class MainWindowTest
+    Implements IDisposable
+    Protected ReadOnly ui As New Ui
+    Protected ReadOnly main As frmMain = OpenMain()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        main.Dispose()
+        ui.Dispose()
+    End Sub
+End Class
+
 ''' <summary>A fresh copy of the shipped database, a scratch folder, and the main window as LoadMain opens it.</summary>
 Public Module Fixture
     Public Function FreshDatabase() As String
@@ -104,9 +116,13 @@ Public Module Fixture
         Return frmmain1
     End Function
 
-    ''' <summary>Calls a handler the form wires to a timer or message, as that event would.</summary>
+    ''' <summary>Calls a handler the form wires to a timer, as its tick would.</summary>
     Public Sub Raise(ByVal form As Object, ByVal handler As String)
-        form.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(form, New Object() {form, EventArgs.Empty})
+        Run(form, handler, form, EventArgs.Empty)
+    End Sub
+
+    Public Sub Run(ByVal form As Object, ByVal method As String, ParamArray args() As Object)
+        form.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(form, args)
     End Sub
 
     ''' <summary>Waits out the last seconds of a minute so that a job set for now is still due when its tick runs.</summary>
