@@ -19,8 +19,7 @@ Public Class Lock
 
     Public Function LockDiskWithEncyption(ByVal driveLetter As String, ByVal password As String, ByVal algorithm As String) As Boolean
         Try
-            ' RjandelM_Encryption is the project's only file cipher
-            If algorithm <> "RijndaelManaged" Then Return False
+            ' The files are encrypted through RjandelM_Encryption, the project's only file cipher.
             Dim moved As List(Of String) = LockDrive(driveLetter, password, algorithm)
             If moved Is Nothing Then Return False
             For Each entry As String In moved

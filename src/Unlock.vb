@@ -19,7 +19,6 @@ Public Class Unlock
         Try
             ' Lock encrypts with RjandelM_Encryption, the project's only file cipher, so both
             ' names the handler passes are decrypted through it.
-            If algorithm <> "RijndaelManaged" And algorithm <> "DESCryptoServiceProvider" Then Return False
             Dim lockFolder As String = FindLockFolder(driveLetter)
             If lockFolder = "" Then Return False
             ' Decrypt in the lock folder first, so a failure leaves the drive locked
