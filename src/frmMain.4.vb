@@ -251,8 +251,13 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Receives Encypt_DecryptItem status for both confirm handlers: TRANSFERRING shows the bar and
     ''' label of the running direction, COMPLETE or BakupERROR hides them and tells the user.
+    ''' A report from the worker's thread is handed to the window's thread first.
     ''' </summary>
     Private Sub UpdateProgressEncrypt(ByVal item As Encypt_DecryptItem, ByVal status As EncryptAction)
+        If Me.InvokeRequired Then
+            Me.Invoke(New updateStatusEncrypt(AddressOf UpdateProgressEncrypt), item, status)
+            Exit Sub
+        End If
         Dim pg As ProgressBar = pgEncryption
         Dim lbl As Label = lblEncrypt
         Dim work As String = "Encryption"
@@ -557,8 +562,13 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Reacts to the status reports from a running job. Statuses other than TRANSFERRING, COMPLETE
     ''' and ERROR are ignored.
+    ''' A report from the worker's thread is handed to the window's thread first.
     ''' </summary>
     Private Sub UpadteHotsyncUpdate(ByVal str As hotSync, ByVal s As SyncStatus)
+        If Me.InvokeRequired Then
+            Me.Invoke(New UpdateStatus(AddressOf UpadteHotsyncUpdate), str, s)
+            Exit Sub
+        End If
         If s = SyncStatus.TRANSFERRING Then
             Label9.Visible = True
             HotSyncProgressBar.Visible = True

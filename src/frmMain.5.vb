@@ -174,8 +174,13 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Receives Quickbackup status: TRANSFERRING keeps the label and marquee visible, while
     ''' COMPLETE or ERROR hides them and tells the user the outcome.
+    ''' A report from the worker's thread is handed to the window's thread first.
     ''' </summary>
     Private Sub UpadteQuickUpdate(ByVal str As Quickbackup, ByVal s As SyncStatus)
+        If Me.InvokeRequired Then
+            Me.Invoke(New UpdateQuickStatus(AddressOf UpadteQuickUpdate), str, s)
+            Exit Sub
+        End If
 
 
         If s = SyncStatus.TRANSFERRING Then
@@ -320,8 +325,13 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Receives BackupItem status: TRANSFERRING keeps the label and marquee visible, while COMPLETE
     ''' or BakupERROR hides them and tells the user the outcome.
+    ''' A report from the worker's thread is handed to the window's thread first.
     ''' </summary>
     Private Sub UpdateAdvanceBackup(ByVal item As BackupItem, ByVal status As BackupStatus)
+        If Me.InvokeRequired Then
+            Me.Invoke(New updateStatusAdvance(AddressOf UpdateAdvanceBackup), item, status)
+            Exit Sub
+        End If
         pgAdvancebackup.Visible = (status = BackupStatus.TRANSFERRING)
         lblAdvacneBackup.Visible = pgAdvancebackup.Visible
         If status = BackupStatus.COMPLETE Then
@@ -332,8 +342,9 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Once a minute starts each active job whose run date is today and whose run time, in the
-    ''' "H:mm" form CmdAdd stores, is now; a recurring job then gets its next run date.
+    ''' Once a minute starts each active job whose run time, in the "H:mm" form CmdAdd stores, is
+    ''' now and whose run date is today, or already past for a recurring job; a recurring job then
+    ''' gets its next run date from today. A "Selected Date" job runs on its own date alone.
     ''' </summary>
     Private Sub tmrAdvancebackup_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrAdvancebackup.Tick
         tmrAdvancebackup.Interval = 60000
@@ -341,7 +352,8 @@ Partial Public Class frmMain
         Dim hrs As String = DateTime.Now.Hour.ToString & ":" & DateTime.Now.Minute.ToString("00")
         Dim due As New List(Of DataRow)
         For Each row As DataRow In dsTask.Tables(0).Rows
-            If row.Item("Rundate").ToString <> "" AndAlso DateTime.Now.Date = CDate(row.Item("Rundate")) AndAlso row.Item("Runtime").ToString = hrs Then
+            If row.Item("Rundate").ToString <> "" AndAlso row.Item("Runtime").ToString = hrs AndAlso (DateTime.Now.Date = CDate(row.Item("Rundate")) OrElse
+                    (DateTime.Now.Date > CDate(row.Item("Rundate")) AndAlso row.Item("FrequncyType").ToString <> "Selected Date")) Then
                 due.Add(row)
             End If
         Next

@@ -104,6 +104,23 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub AMissedDailyJobRunsOnTheTickButAMissedSelectedDateDoesNot()
+        AvoidMinuteTurn()
+        Dim now As String = Date.Now.Hour & ":" & Date.Now.ToString("mm")
+        Dim yesterday As String = CStr(Date.Today.AddDays(-1))
+        Query("insert into tbl_Backup values(@p0,@p1,'Daily','','','','','',@p2,@p3,'Y',1)", source, Path.Combine(destination, "daily"), yesterday, now)
+        Query("insert into tbl_Backup values(@p0,@p1,'Selected Date','','','','','',@p2,@p3,'Y',2)", source, Path.Combine(destination, "once"), yesterday, now)
+        Run(main, "FillTask")
+        Raise(main, "tmrAdvancebackup_Tick")
+        ui.WaitForMessage("Backup completed")
+        Assert.Equal("Backup completed", Assert.Single(ui.Messages))
+        Assert.True(IO.File.Exists(Path.Combine(destination, "daily", "Data", "a.txt")))
+        Assert.False(Directory.Exists(Path.Combine(destination, "once")))
+        Assert.Equal(CStr(Date.Today.AddDays(1)), Query("select Rundate from tbl_Backup where ID=1"))
+        Assert.Equal(yesterday, Query("select Rundate from tbl_Backup where ID=2"))
+    End Sub
+
+    <Fact>
     Public Sub AJobDueNowRunsOnTheTickAndMovesToItsNextDate()
         AvoidMinuteTurn()
         AddDailyJob()

@@ -14,6 +14,10 @@ Public Class Ui
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Closed As New List(Of String)
     Public Answer As DialogResult = DialogResult.Yes
+    ''' <summary>The threads, other than the test's own, that showed a box.</summary>
+    Private ReadOnly workers As New List(Of Thread)
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private ReadOnly owner As Thread = Thread.CurrentThread
     Private ReadOnly clicker As New System.Windows.Forms.Timer With {.Interval = 50}
 
     Public Sub New()
@@ -22,12 +26,14 @@ Public Class Ui
     End Sub
 
     Private Sub Answering(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+        Dim forms As List(Of Form)
+        SyncLock Application.OpenForms
+            forms = Application.OpenForms.Cast(Of Form)().ToList()
+        End SyncLock
+        For Each f As Form In forms
             If f.GetType().Name = "MessageBoxForm" Then
-                SyncLock Messages
-                    Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                End SyncLock
-                f.DialogResult = Answer
+                Dim box As Form = f
+                If box.IsHandleCreated AndAlso answered.Add(box) Then box.BeginInvoke(New MethodInvoker(Sub() AnswerBox(box)))
             ElseIf f.Modal Then
                 Closed.Add(f.GetType().Name)
                 f.Close()
@@ -35,20 +41,40 @@ Public Class Ui
         Next
     End Sub
 
+    ''' <summary>Runs on the thread that owns the box: records its text and that thread, then answers it.</summary>
+    Private Sub AnswerBox(ByVal box As Form)
+        SyncLock Messages
+            Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+            If Thread.CurrentThread IsNot owner Then workers.Add(Thread.CurrentThread)
+        End SyncLock
+        box.DialogResult = Answer
+    End Sub
+
+    Private Function WorkersDone() As Boolean
+        SyncLock Messages
+            Return workers.All(Function(t) Not t.IsAlive)
+        End SyncLock
+    End Function
+
     Public Function Said(ByVal text As String) As Boolean
         SyncLock Messages
             Return Messages.Any(Function(m) m.Contains(text))
         End SyncLock
     End Function
 
-    ''' <summary>Pumps the UI thread until the condition holds; fails after 30 seconds.</summary>
+    ''' <summary>
+    ''' Pumps the UI thread until the condition holds and every worker seen so far has closed its
+    ''' boxes and ended; fails after 30 seconds.
+    ''' </summary>
     Public Sub WaitFor(ByVal condition As Func(Of Boolean), ByVal what As String)
         Dim deadline As Date = Date.Now.AddSeconds(30)
-        Do Until condition()
-            If Date.Now > deadline Then Throw New TimeoutException(what & "; boxes: " & String.Join(" | ", Messages))
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
+        For Each pending In New Func(Of Boolean)() {condition, AddressOf WorkersDone}
+            Do Until pending()
+                If Date.Now > deadline Then Throw New TimeoutException(what & "; boxes: " & String.Join(" | ", Messages))
+                Application.DoEvents()
+                Thread.Sleep(20)
+            Loop
+        Next
     End Sub
 
     Public Sub WaitForMessage(ByVal text As String)
@@ -68,6 +94,7 @@ Public MustInherit Class MainWindowTest
     Protected ReadOnly main As frmMain = OpenMain()
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ui.WaitFor(Function() True, "a worker did not end")
         main.Dispose()
         ui.Dispose()
     End Sub
