@@ -68,13 +68,11 @@ Public Class Ui
     ''' </summary>
     Public Sub WaitFor(ByVal condition As Func(Of Boolean), ByVal what As String)
         Dim deadline As Date = Date.Now.AddSeconds(30)
-        For Each pending In New Func(Of Boolean)() {condition, AddressOf WorkersDone}
-            Do Until pending()
-                If Date.Now > deadline Then Throw New TimeoutException(what & "; boxes: " & String.Join(" | ", Messages))
-                Application.DoEvents()
-                Thread.Sleep(20)
-            Loop
-        Next
+        Do Until condition() AndAlso WorkersDone()
+            If Date.Now > deadline Then Throw New TimeoutException(what & "; boxes: " & String.Join(" | ", Messages))
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
     End Sub
 
     Public Sub WaitForMessage(ByVal text As String)
