@@ -129,7 +129,11 @@ Public Class BackupItem
             Dim dest As String = Me.DestinationPath + "\" + Me.SourcePath.Substring(Me.SourcePath.LastIndexOf(Path.DirectorySeparatorChar), Me.SourcePath.Length - Me.SourcePath.LastIndexOf(Path.DirectorySeparatorChar))
             If Directory.Exists(dest) = False Then Directory.CreateDirectory(dest)
             delegateUpdateStatus.Invoke(Me, BackupStatus.TRANSFERRING)
-            My.Computer.FileSystem.CopyDirectory(Me.SourcePath, dest, True)
+            If Directory.Exists(Me.SourcePath) Then
+                My.Computer.FileSystem.CopyDirectory(Me.SourcePath, dest, True)
+            Else
+                My.Computer.FileSystem.CopyFile(Me.SourcePath, dest + "\" + Name, True)
+            End If
             delegateUpdateStatus.Invoke(Me, BackupStatus.COMPLETE)
         Catch ex As Exception
             delegateUpdateStatus.Invoke(Me, BackupStatus.BakupERROR)

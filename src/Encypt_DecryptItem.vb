@@ -26,21 +26,22 @@ Public Class Encypt_DecryptItem
         up.Invoke(Me, EncryptAction.TRANSFERRING)
         Try
             Dim e As New RjandelM_Encryption
+            Dim done As Boolean
             Try
                 If Direction = RjandelM_Encryption.CryptoAction.ActionEncrypt Then
 
-                    e.EncryptOrDecryptFile(source, source + ".Encrypted", Direction, Password)
+                    done = e.EncryptOrDecryptFile1(source, source + ".Encrypted", Direction, Password)
 
                 Else
 
-                    e.EncryptOrDecryptFile(source, source.Substring(0, source.LastIndexOf(".")), RjandelM_Encryption.CryptoAction.ActionDecrypt, Password)
+                    done = e.EncryptOrDecryptFile1(source, source.Substring(0, source.LastIndexOf(".")), RjandelM_Encryption.CryptoAction.ActionDecrypt, Password)
 
                 End If
             Catch ex As Exception
                 MessageBox.Show("Error occured during encrypting file", "Prominent Pro Backup", MessageBoxButtons.OK)
             End Try
 
-            up.Invoke(Me, EncryptAction.COMPLETE)
+            up.Invoke(Me, If(done, EncryptAction.COMPLETE, EncryptAction.BakupERROR))
         Catch ex As Exception
             up.Invoke(Me, EncryptAction.BakupERROR)
         End Try
@@ -48,21 +49,22 @@ Public Class Encypt_DecryptItem
     Private Sub FolderEncrypt()
         up.Invoke(Me, EncryptAction.TRANSFERRING)
         Try
-            FolderEncryption_Decryption(source, Direction, Password)
-            up.Invoke(Me, EncryptAction.COMPLETE)
+            up.Invoke(Me, If(FolderEncryption_Decryption(source, Direction, Password), EncryptAction.COMPLETE, EncryptAction.BakupERROR))
         Catch ex As Exception
             up.Invoke(Me, EncryptAction.BakupERROR)
         End Try
     End Sub
     Private Function FolderEncryption_Decryption(ByVal folderName As String, ByVal Direction As RjandelM_Encryption.CryptoAction, ByVal Password As String) As Boolean
         Dim strFolderDir As New DirectoryInfo(folderName)
+        FolderEncryption_Decryption = True
         For Each fl As FileInfo In strFolderDir.GetFiles()
             If Direction = RjandelM_Encryption.CryptoAction.ActionEncrypt Then
                 If fl.FullName.EndsWith(".Encrypted") Then Continue For
                 Try
                     Dim ob As New RjandelM_Encryption
-                    ob.EncryptOrDecryptFile(fl.FullName, fl.FullName + ".Encrypted", RjandelM_Encryption.CryptoAction.ActionEncrypt, Password)
+                    If Not ob.EncryptOrDecryptFile1(fl.FullName, fl.FullName + ".Encrypted", RjandelM_Encryption.CryptoAction.ActionEncrypt, Password) Then FolderEncryption_Decryption = False
                 Catch ex As Exception
+                    FolderEncryption_Decryption = False
                 End Try
             Else
                 Dim ob As New RjandelM_Encryption
@@ -73,16 +75,16 @@ Public Class Encypt_DecryptItem
 
                     Dim b As Boolean = ob.EncryptOrDecryptFile1(fl.FullName, fl.FullName.Substring(0, fl.FullName.LastIndexOf(".")), RjandelM_Encryption.CryptoAction.ActionDecrypt, Password)
                     If Not b Then
-                        Exit Function
+                        Return False
                     End If
                 Catch ex As Exception
-
+                    FolderEncryption_Decryption = False
                 End Try
 
             End If
         Next fl
         For Each subDir As DirectoryInfo In strFolderDir.GetDirectories()
-            FolderEncryption_Decryption(subDir.FullName, Direction, Password)
+            If Not FolderEncryption_Decryption(subDir.FullName, Direction, Password) Then FolderEncryption_Decryption = False
         Next subDir
     End Function
 

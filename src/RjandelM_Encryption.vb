@@ -93,7 +93,7 @@ Public Class RjandelM_Encryption
 
             ' Setup the encryption objects
             Dim AlgRijndael As New RijndaelManaged()
-            ReDim bytBuffer(lngFileLength)
+            ReDim bytBuffer(4095)
 
             ' Determine if we will be Encrypting or Decrypting
             Select Case Direction
@@ -108,9 +108,12 @@ Public Class RjandelM_Encryption
                     AlgRijndael.CreateDecryptor(bytKey, bytIV), _
                     CryptoStreamMode.Write)
             End Select
-            intBytesInCurrentBlock = _
-            fsInput.Read(bytBuffer, 0, lngFileLength)
-            csEncrypt.Write(bytBuffer, 0, intBytesInCurrentBlock)
+            ' The file goes through in blocks of the buffer's size, so no length is too large for memory
+            intBytesInCurrentBlock = fsInput.Read(bytBuffer, 0, bytBuffer.Length)
+            Do While intBytesInCurrentBlock > 0
+                csEncrypt.Write(bytBuffer, 0, intBytesInCurrentBlock)
+                intBytesInCurrentBlock = fsInput.Read(bytBuffer, 0, bytBuffer.Length)
+            Loop
             csEncrypt.Close()
 
             ' Close the streams
@@ -150,7 +153,7 @@ Public Class RjandelM_Encryption
                 MessageBox.Show("Please check to make sure that you entered the correctpassword.", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             Else
-                Dim fi As New FileInfo(strInputFile)
+                Dim fi As New FileInfo(strOutputFile)
                 fi.Delete()
                 MessageBox.Show("This file cannot be encrypted.", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
@@ -190,7 +193,7 @@ Public Class RjandelM_Encryption
 
             ' Setup the encryption objects
             Dim AlgRijndael As New RijndaelManaged()
-            ReDim bytBuffer(lngFileLength)
+            ReDim bytBuffer(4095)
 
             ' Determine if we will be Encrypting or Decrypting
             Select Case Direction
@@ -206,9 +209,12 @@ Public Class RjandelM_Encryption
                     CryptoStreamMode.Write)
             End Select
 
-            intBytesInCurrentBlock = _
-            fsInput.Read(bytBuffer, 0, lngFileLength)
-            csEncrypt.Write(bytBuffer, 0, intBytesInCurrentBlock)
+            ' The file goes through in blocks of the buffer's size, so no length is too large for memory
+            intBytesInCurrentBlock = fsInput.Read(bytBuffer, 0, bytBuffer.Length)
+            Do While intBytesInCurrentBlock > 0
+                csEncrypt.Write(bytBuffer, 0, intBytesInCurrentBlock)
+                intBytesInCurrentBlock = fsInput.Read(bytBuffer, 0, bytBuffer.Length)
+            Loop
             csEncrypt.Close()
 
             ' Close the streams
@@ -249,7 +255,7 @@ Public Class RjandelM_Encryption
                 MessageBox.Show("Please check to make sure that you entered the correctpassword.", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else
 
-                Dim fi As New FileInfo(strInputFile)
+                Dim fi As New FileInfo(strOutputFile)
                 fi.Delete()
                 MessageBox.Show("This file cannot be encrypted.", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 

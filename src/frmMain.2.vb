@@ -91,6 +91,8 @@ Partial Public Class frmMain
             If RegistrationHandle = IntPtr.Zero.ToInt32 Then
             End If
         Catch ex As Exception
+        Finally
+            Marshal.FreeHGlobal(pointerToDeviceNotification)
         End Try
     End Sub
     ''' <summary>

@@ -58,7 +58,7 @@ Partial Public Class frmMain
             FillHotSyncList()
             FillTask()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Prominent Pro Backup", MessageBoxButtons.OK)
         End Try
         If demo = "Y" And tot = 0 Then
             Dim demoDisplay As New frmDemoDisplay
@@ -440,14 +440,14 @@ Partial Public Class frmMain
         Else
             flaglock = True
             MessageBox.Show("This drive is not locked", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Txtpass.Text = ""
-            TxtConPass.Text = ""
+            txtPass1.Text = ""
+            txtConfirmPass1.Text = ""
             Exit Sub
         End If
         If flaglock = True Then
             MessageBox.Show("This drive is not locked", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Txtpass.Text = ""
-            TxtConPass.Text = ""
+            txtPass1.Text = ""
+            txtConfirmPass1.Text = ""
         Else
             Dim strFolderLocation As String
             If System.IO.File.Exists(lockDriveLetter & ":\recycler" & StrDriveLetter & "\~~bp~~" & StrDriveLetter & "\pF\p") Then
@@ -465,8 +465,8 @@ Partial Public Class frmMain
             End If
             If strFolderLocation = "" Then
                 MessageBox.Show("Unexpected error occured", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Txtpass.Text = ""
-                TxtConPass.Text = ""
+                txtPass1.Text = ""
+                txtConfirmPass1.Text = ""
                 Exit Sub
             End If
 

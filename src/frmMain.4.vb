@@ -16,13 +16,12 @@ Partial Public Class frmMain
         ' A selection in the list view takes priority over the tree. The tree is used only when no
         ' list item is selected.
         If expEncryptLV.SelectedItems.Count > 0 Then
-            If expEncryptLV.FocusedItem.SubItems(1).Text.ToUpper = "SYSTEM FOLDER" Then
+            If expEncryptLV.SelectedItems(0).SubItems(1).Text.ToUpper = "SYSTEM FOLDER" Then
                 MessageBox.Show("Please select a normal folder", "Corvale Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
-            ' Sub-item 5 of the focused list item is used as the full path. FocusedItem can differ
-            ' from the selected item when several items are selected.
-            strSource = expEncryptLV.FocusedItem.SubItems(5).Text
+            ' Sub-item 5 of the selected list item is used as the full path.
+            strSource = expEncryptLV.SelectedItems(0).SubItems(5).Text
         Else
             If expEncryptTree.SelectedItem.IsNetworkDrive Then
                 MessageBox.Show("Please select a normal folder", "Corvale Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -101,7 +100,8 @@ Partial Public Class frmMain
     End Sub
     ''' <summary>
     ''' Walks a folder tree depth-first. It handles the files directly in folderName first, then
-    ''' calls itself for each subfolder with the same direction and password.
+    ''' calls itself for each subfolder with the same direction and password. Returns False when a
+    ''' file in the tree failed.
     ''' </summary>
     Private Function FolderEncryption_Decryption(ByVal folderName As String, ByVal Direction As RjandelM_Encryption.CryptoAction, ByVal Password As String) As Boolean
 
@@ -110,6 +110,7 @@ Partial Public Class frmMain
         Dim fi As IO.FileInfo
         Dim dinext As IO.DirectoryInfo
         Dim objen As RjandelM_Encryption
+        FolderEncryption_Decryption = True
 
         ' Encrypt or decrypt the files in the directory.
         For Each fi In di.GetFiles()
@@ -122,11 +123,11 @@ Partial Public Class frmMain
                     Try
                         objen = New RjandelM_Encryption
                         ' Output is written beside the input with ".Encrypted" appended. An
-                        ' exception on one file is swallowed, and the loop goes on with the next
-                        ' file.
+                        ' exception on one file makes the result False, and the loop goes on with
+                        ' the next file.
                         objen.EncryptOrDecryptFile(fi.FullName, fi.FullName & ".Encrypted", RjandelM_Encryption.CryptoAction.ActionEncrypt, Password)
                     Catch ex As Exception
-
+                        FolderEncryption_Decryption = False
                     End Try
                 End If
             Else
@@ -136,13 +137,12 @@ Partial Public Class frmMain
                         ' The output name drops everything after the last dot. For example,
                         ' "C:\d\a.txt.Encrypted" becomes "C:\d\a.txt".
                         Dim Result As Boolean = objCrypt.EncryptOrDecryptFile1(fi.FullName, fi.FullName.Substring(0, fi.FullName.LastIndexOf(".")), RjandelM_Encryption.CryptoAction.ActionDecrypt, Password)
-                        ' A False result, which may come from a wrong password, stops this call.
-                        ' The remaining files and subfolders of this folder are skipped, but a
-                        ' parent call ignores the returned value and carries on with its other
-                        ' subfolders.
-                        If Result = False Then Exit Function
+                        ' A False result, which may come from a wrong password, stops this call and
+                        ' returns False. The remaining files and subfolders of this folder are
+                        ' skipped, while a parent call carries on with its other subfolders.
+                        If Result = False Then Return False
                     Catch ex As Exception
-
+                        FolderEncryption_Decryption = False
                     End Try
                 Else
 
@@ -153,7 +153,7 @@ Partial Public Class frmMain
 
         ' The recursion has no depth limit other than the real folder nesting.
         For Each dinext In di.GetDirectories()
-            FolderEncryption_Decryption(dinext.FullName, Direction, Password)
+            If Not FolderEncryption_Decryption(dinext.FullName, Direction, Password) Then FolderEncryption_Decryption = False
         Next
 
     End Function
@@ -165,11 +165,11 @@ Partial Public Class frmMain
     Private Sub btnDecryptConfirm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDecryptConfirm.Click
         Dim strSource As String = ""
         If expDecryptLV.SelectedItems.Count > 0 Then
-            If expDecryptLV.FocusedItem.SubItems(1).Text.ToUpper = "SYSTEM FOLDER" Then
+            If expDecryptLV.SelectedItems(0).SubItems(1).Text.ToUpper = "SYSTEM FOLDER" Then
                 MessageBox.Show("Please select a normal folder", "Corvale Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
-            strSource = expDecryptLV.FocusedItem.SubItems(5).Text
+            strSource = expDecryptLV.SelectedItems(0).SubItems(5).Text
 
         Else
             If expDecryptTree.SelectedItem.IsNetworkDrive Then

@@ -80,12 +80,12 @@ Partial Public Class frmMain
         ' A selected list item takes priority as the source; without one the folder selected in
         ' the source tree is used.
         If expLvQuickSource.SelectedItems.Count > 0 Then
-            If expLvQuickSource.FocusedItem.SubItems(1).Text.ToUpper = "SYSTEM FOLDER" Then
+            If expLvQuickSource.SelectedItems(0).SubItems(1).Text.ToUpper = "SYSTEM FOLDER" Then
                 MessageBox.Show("Please select a normal folder as source", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             Else
-                ' Sub-item 5 of the focused list item holds the item's path.
-                SourcePath = DirectCast(expLvQuickSource, ListView).FocusedItem.SubItems(5).Text
+                ' Sub-item 5 of the selected list item holds the item's path.
+                SourcePath = DirectCast(expLvQuickSource, ListView).SelectedItems(0).SubItems(5).Text
             End If
         Else
             If expTreeQuickSource.SelectedItem.IsNetworkDrive = True Then
@@ -452,10 +452,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
             ' A day already past this month moves to next month, e.g. today the 20th and day 5:
-            ' one month ahead, then 5 - 20 = -15 days, giving the 5th of next month.
+            ' the 1st of next month, then 5 - 1 = 4 days on, giving the 5th of next month.
             If DateTime.Now.Date.Day > CDbl(cmbMonthly.Text) Then
-                afterMonth = DateTime.Now.Date.AddMonths(1)
-                rundat = afterMonth.AddDays(CInt(cmbMonthly.Text) - DateTime.Now.Date.Day)
+                afterMonth = DateTime.Now.Date.AddDays(1 - DateTime.Now.Date.Day).AddMonths(1)
+                rundat = afterMonth.AddDays(CInt(cmbMonthly.Text) - 1)
             Else
                 ' Day not yet passed stays in this month, e.g. today the 10th and day 25 gives 15
                 ' days ahead.
@@ -477,9 +477,8 @@ Partial Public Class frmMain
             afterday = cmbday.Text
         ElseIf radOnSelectedDay.Checked Then
             frequency = "Selected Date"
-            ' Refuses the date only when it is earlier than today and the time is not later than
-            ' now; And evaluates both comparisons.
-            If dtpDate.Value.Date < DateTime.Now.Date And dtpTime.Value.TimeOfDay <= DateTime.Now.TimeOfDay Then
+            ' Refuses a date earlier than today, or today with a time that is not later than now.
+            If dtpDate.Value.Date < DateTime.Now.Date Or (dtpDate.Value.Date = DateTime.Now.Date And dtpTime.Value.TimeOfDay <= DateTime.Now.TimeOfDay) Then
                 MessageBox.Show("Plese select valid date and time", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
@@ -499,8 +498,7 @@ Partial Public Class frmMain
         ' frequency stays empty when no frequency option is checked.
         If frequency = "" Then
             MessageBox.Show("Please select any frequency type", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        Else
-            AddnewSchedule(source, destination, frequency, daily, Weekdays, monthly, afterday, selectdate, rundat, tim)
+        ElseIf AddnewSchedule(source, destination, frequency, daily, Weekdays, monthly, afterday, selectdate, rundat, tim) Then
             ' Reloads the list so the newly saved job shows, and clears the path boxes for the
             ' next entry.
             FillTask()
@@ -561,6 +559,7 @@ Partial Public Class frmMain
             cmd.ExecuteNonQuery()
             MessageBox.Show("Successfully inserted", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
+            MessageBox.Show("Sorry ! Error occured! Please try again", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Finally
             ' Closes the connection whether the insert succeeded or failed.

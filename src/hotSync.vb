@@ -318,7 +318,7 @@ Public Class hotSync
     End Sub
     ''' <summary>
     ''' Recursive copy that overwrites existing files. Any exception ends the copy of the current
-    ''' folder's remaining entries silently, with no callback.
+    ''' folder's remaining entries and sends ERROR.
     ''' </summary>
     Private Sub copyDir3(ByVal Src As String, ByVal Dst As String)
         Dim Files() As String
@@ -349,7 +349,7 @@ Public Class hotSync
 
             Next
         Catch ex As System.Exception
-
+            up.Invoke(Me, SyncStatus.ERROR)
 
         End Try
 
@@ -487,7 +487,7 @@ Public Class hotSync
 
     ''' <summary>
     ''' Same merge rules as sync1, except that a top-level subfolder named sa is skipped, and
-    ''' failures are swallowed without a dialog or an ERROR callback.
+    ''' failures send ERROR without a dialog.
     ''' </summary>
     Public Sub bisync1(ByVal srcDir As DirectoryInfo, ByVal dstdir As DirectoryInfo, ByVal sa As String)
         If srcDir.Exists = False Then
@@ -581,6 +581,7 @@ Public Class hotSync
 
 
                             Catch ex As System.Exception
+                                up.Invoke(Me, SyncStatus.ERROR)
                             End Try
                         Else : End If
 
@@ -616,19 +617,20 @@ Public Class hotSync
                             dstItem3.CopyTo(src + "\" + dstItem3.Name, True)
 
                         Catch ex As System.Exception
+                            up.Invoke(Me, SyncStatus.ERROR)
                         End Try
                     ElseIf TypeOf dstItemPair.Value Is DirectoryInfo Then
                         If (CType(dstItemPair.Value, DirectoryInfo).Exists) Then
 
-                            ' The trailing separator makes CopyDir2 use src unchanged, so the
-                            ' contents of a destination-only folder are copied straight into src,
-                            ' not into a subfolder of the same name.
-                            CopyDir2(CType(dstItemPair.Value, DirectoryInfo).FullName, src + Path.DirectorySeparatorChar)
+                            ' src has no trailing separator, so CopyDir2 recreates the folder
+                            ' under its own name inside src.
+                            CopyDir2(CType(dstItemPair.Value, DirectoryInfo).FullName, src)
                         End If
                     End If
                 Loop
 
             Catch ex As System.Exception
+                up.Invoke(Me, SyncStatus.ERROR)
             End Try
         End If
     End Sub

@@ -67,6 +67,13 @@ Public Class BackupTests
         Assert.Equal("Sucessfully deleted", ui.Messages.Last())
         Assert.Empty(main.ListViewBackup.Items)
         Assert.Equal("N", Query("select Status from tbl_Backup where ID=1"))
+        Query("create trigger refuse before insert on tbl_Backup begin select raise(abort, 'locked'); end")
+        main.TxtBackSource.Text = source
+        main.TxtBackDest.Text = destination
+        ui.Messages.Clear()
+        main.CmdAdd.PerformClick()
+        Assert.Equal("Sorry ! Error occured! Please try again", Assert.Single(ui.Messages))
+        Assert.Equal(source, main.TxtBackSource.Text)
     End Sub
 
     <Fact>
@@ -82,6 +89,14 @@ Public Class BackupTests
         Assert.Equal("alpha", IO.File.ReadAllText(Path.Combine(destination, "Data", "a.txt")))
         Assert.Equal("beta", IO.File.ReadAllText(Path.Combine(destination, "Data", "sub", "b.txt")))
         Assert.False(main.pgAdvancebackup.Visible)
+        ' A job whose source is one file copies that file.
+        Query("insert into tbl_Backup values(@p0,@p1,'Daily','','','','','','','','Y',2)", Path.Combine(source, "a.txt"), destination)
+        Run(main, "FillTask")
+        main.ListViewBackup.Items(1).Selected = True
+        ui.Messages.Clear()
+        main.CmdBack.PerformClick()
+        ui.WaitForMessage("Backup completed")
+        Assert.Equal("alpha", IO.File.ReadAllText(Path.Combine(destination, "a.txt", "a.txt")))
     End Sub
 
     <Fact>

@@ -3,19 +3,21 @@ Public Class EncryptionTests
     Inherits MainWindowTest
     Private ReadOnly folder As String = ScratchFolder()
 
-    Private Sub Encrypt(ByVal target As String, ByVal password As String)
+    ''' <summary>Encrypts the folder, or the file selected in the list; focus, when given, is left on another row.</summary>
+    Private Sub Encrypt(ByVal target As String, ByVal password As String, Optional ByVal outcome As String = "Encryption completed", Optional ByVal focus As String = Nothing)
         main.btnEncyption.PerformClick()
         main.expEncryptTree.SelectedItem = New ExplorerControls.CShItem(folder)
         If IO.File.Exists(target) Then SelectRow(main.expEncryptLV, target)
+        If focus IsNot Nothing Then main.expEncryptLV.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(5).Text = focus).Focused = True
         main.txtEncryptPass.Text = password
         main.txtEncryptConPass.Text = password
         ui.Messages.Clear()
         main.btnEncryptConfirm.PerformClick()
-        ui.WaitForMessage("Encryption completed")
+        ui.WaitForMessage(outcome)
         Assert.False(main.pgEncryption.Visible)
     End Sub
 
-    Private Sub Decrypt(ByVal target As String, ByVal password As String)
+    Private Sub Decrypt(ByVal target As String, ByVal password As String, Optional ByVal outcome As String = "Decryption completed")
         main.btnDecyptpanel.PerformClick()
         main.expDecryptTree.SelectedItem = New ExplorerControls.CShItem(folder)
         If IO.File.Exists(target) Then SelectRow(main.expDecryptLV, target)
@@ -23,7 +25,7 @@ Public Class EncryptionTests
         main.txtDecryptConPass.Text = password
         ui.Messages.Clear()
         main.btnDecryptConfirm.PerformClick()
-        ui.WaitForMessage("Decryption completed")
+        ui.WaitForMessage(outcome)
         Assert.False(main.pgDecrypt.Visible)
     End Sub
 
@@ -41,10 +43,20 @@ Public Class EncryptionTests
     End Sub
 
     <Fact>
+    Public Sub AFileThatCannotBeEncryptedIsKeptAndTheFolderRunFails()
+        Dim a = MakeFile(Path.Combine(folder, "a.txt"), "first file")
+        Dim b = MakeFile(Path.Combine(folder, "b.txt"), "kept")
+        Directory.CreateDirectory(b & ".Encrypted")
+        Encrypt(folder, "secret", "Error during encryption")
+        Assert.Equal("kept", IO.File.ReadAllText(b))
+        Assert.True(IO.File.Exists(a & ".Encrypted"))
+    End Sub
+
+    <Fact>
     Public Sub SingleFileComesBackTheSame()
         Dim a = MakeFile(Path.Combine(folder, "a.txt"), "only this one")
         Dim other = MakeFile(Path.Combine(folder, "other.txt"), "left alone")
-        Encrypt(a, "secret")
+        Encrypt(a, "secret", focus:=other)
         Assert.True(IO.File.Exists(a & ".Encrypted"))
         Assert.False(IO.File.Exists(a))
         Assert.True(IO.File.Exists(other))
@@ -54,11 +66,12 @@ Public Class EncryptionTests
     End Sub
 
     <Fact>
-    Public Sub WrongPasswordLeavesTheEncryptedFile()
+    Public Sub WrongPasswordLeavesTheEncryptedFileAndFails()
         Dim a = MakeFile(Path.Combine(folder, "a.txt"), "guarded")
         Encrypt(a, "secret")
-        Decrypt(a & ".Encrypted", "wrong-one")
+        Decrypt(a & ".Encrypted", "wrong-one", "Error during decryption")
         Assert.True(ui.Said("correctpassword"))
+        Decrypt(folder, "wrong-one", "Error during decryption")
         Assert.True(IO.File.Exists(a & ".Encrypted"))
         Assert.False(IO.File.Exists(a))
     End Sub

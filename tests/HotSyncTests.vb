@@ -82,6 +82,14 @@ Public Class HotSyncTests
         RunSelected()
         Assert.Equal("new", IO.File.ReadAllText(Path.Combine(destination, "new.txt")))
         Assert.Equal("theirs", IO.File.ReadAllText(Path.Combine(source, "theirs.txt")))
+        ' Differently named folders: a folder found only in the destination's copy comes back as a folder.
+        Dim other = Path.Combine(root, "c", "Backup")
+        MakeFile(Path.Combine(other, "Data", "Sub", "deep.txt"), "deep")
+        AddJob(other, True)
+        RunSelected()
+        Assert.Equal("deep", IO.File.ReadAllText(Path.Combine(source, "Sub", "deep.txt")))
+        Assert.False(IO.File.Exists(Path.Combine(source, "deep.txt")))
+        Assert.Equal("new", IO.File.ReadAllText(Path.Combine(other, "Data", "new.txt")))
     End Sub
 
     <Fact>
