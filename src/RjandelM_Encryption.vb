@@ -84,7 +84,6 @@ Public Class RjandelM_Encryption
             ' Declare variables for buffering data
             Dim bytBuffer() As Byte
             Dim lngBytesProcessed As Long = 0
-            Dim lngFileLength As Long = fsInput.Length
             Dim intBytesInCurrentBlock As Integer
 
             ' Encryption stream
@@ -184,7 +183,6 @@ Public Class RjandelM_Encryption
             ' Declare variables for buffering data
             Dim bytBuffer() As Byte
             Dim lngBytesProcessed As Long = 0
-            Dim lngFileLength As Long = fsInput.Length
             Dim intBytesInCurrentBlock As Integer
 
             ' Encryption stream
