@@ -3,7 +3,7 @@ Imports System.IO
 
 Public Class Encypt_DecryptItem
     Public source As String
-    Public Direction As RjandelM_Encryption.CryptoAction
+    Public Direction As RijndaelManaged_Encryption.CryptoAction
     Public Password As String
     Public type As String
     Public up As updateStatusEncrypt
@@ -25,16 +25,16 @@ Public Class Encypt_DecryptItem
     Private Sub FileEncypt()
         up.Invoke(Me, EncryptAction.TRANSFERRING)
         Try
-            Dim e As New RjandelM_Encryption
+            Dim e As New RijndaelManaged_Encryption
             Dim done As Boolean
             Try
-                If Direction = RjandelM_Encryption.CryptoAction.ActionEncrypt Then
+                If Direction = RijndaelManaged_Encryption.CryptoAction.ActionEncrypt Then
 
                     done = e.EncryptOrDecryptFile1(source, source + ".Encrypted", Direction, Password)
 
                 Else
 
-                    done = e.EncryptOrDecryptFile1(source, source.Substring(0, source.LastIndexOf(".")), RjandelM_Encryption.CryptoAction.ActionDecrypt, Password)
+                    done = e.EncryptOrDecryptFile1(source, source.Substring(0, source.LastIndexOf(".")), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, Password)
 
                 End If
             Catch ex As Exception
@@ -54,26 +54,26 @@ Public Class Encypt_DecryptItem
             up.Invoke(Me, EncryptAction.BakupERROR)
         End Try
     End Sub
-    Private Function FolderEncryption_Decryption(ByVal folderName As String, ByVal Direction As RjandelM_Encryption.CryptoAction, ByVal Password As String) As Boolean
+    Private Function FolderEncryption_Decryption(ByVal folderName As String, ByVal Direction As RijndaelManaged_Encryption.CryptoAction, ByVal Password As String) As Boolean
         Dim strFolderDir As New DirectoryInfo(folderName)
         FolderEncryption_Decryption = True
         For Each fl As FileInfo In strFolderDir.GetFiles()
-            If Direction = RjandelM_Encryption.CryptoAction.ActionEncrypt Then
+            If Direction = RijndaelManaged_Encryption.CryptoAction.ActionEncrypt Then
                 If fl.FullName.EndsWith(".Encrypted") Then Continue For
                 Try
-                    Dim ob As New RjandelM_Encryption
-                    If Not ob.EncryptOrDecryptFile1(fl.FullName, fl.FullName + ".Encrypted", RjandelM_Encryption.CryptoAction.ActionEncrypt, Password) Then FolderEncryption_Decryption = False
+                    Dim ob As New RijndaelManaged_Encryption
+                    If Not ob.EncryptOrDecryptFile1(fl.FullName, fl.FullName + ".Encrypted", RijndaelManaged_Encryption.CryptoAction.ActionEncrypt, Password) Then FolderEncryption_Decryption = False
                 Catch ex As Exception
                     FolderEncryption_Decryption = False
                 End Try
             Else
-                Dim ob As New RjandelM_Encryption
+                Dim ob As New RijndaelManaged_Encryption
                 If fl.FullName.EndsWith(".Encrypted") = False Then
                     Continue For
                 End If
                 Try
 
-                    Dim b As Boolean = ob.EncryptOrDecryptFile1(fl.FullName, fl.FullName.Substring(0, fl.FullName.LastIndexOf(".")), RjandelM_Encryption.CryptoAction.ActionDecrypt, Password)
+                    Dim b As Boolean = ob.EncryptOrDecryptFile1(fl.FullName, fl.FullName.Substring(0, fl.FullName.LastIndexOf(".")), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, Password)
                     If Not b Then
                         Return False
                     End If

@@ -19,7 +19,7 @@ Public Class Lock
 
     Public Function LockDiskWithEncyption(ByVal driveLetter As String, ByVal password As String, ByVal algorithm As String) As Boolean
         Try
-            ' The files are encrypted through RjandelM_Encryption, the project's only file cipher.
+            ' The files are encrypted through RijndaelManaged_Encryption, the project's only file cipher.
             Dim moved As List(Of String) = LockDrive(driveLetter, password, algorithm)
             If moved Is Nothing Then Return False
             For Each entry As String In moved
@@ -72,8 +72,8 @@ Public Class Lock
     End Function
 
     Private Function EncryptFile(ByVal fileName As String, ByVal password As String) As Boolean
-        Dim ob As New RjandelM_Encryption
-        Return ob.EncryptOrDecryptFile1(fileName, fileName & ".Encrypted", RjandelM_Encryption.CryptoAction.ActionEncrypt, password)
+        Dim ob As New RijndaelManaged_Encryption
+        Return ob.EncryptOrDecryptFile1(fileName, fileName & ".Encrypted", RijndaelManaged_Encryption.CryptoAction.ActionEncrypt, password)
     End Function
 
 End Class

@@ -17,7 +17,7 @@ Public Class Unlock
 
     Public Function UnLockDiskWithEncryption(ByVal driveLetter As String, ByVal password As String, ByVal algorithm As String) As Boolean
         Try
-            ' Lock encrypts with RjandelM_Encryption, the project's only file cipher, so both
+            ' Lock encrypts with RijndaelManaged_Encryption, the project's only file cipher, so both
             ' names the handler passes are decrypted through it.
             Dim lockFolder As String = FindLockFolder(driveLetter)
             If lockFolder = "" Then Return False
@@ -77,8 +77,8 @@ Public Class Unlock
 
     Private Function DecryptFile(ByVal fileName As String, ByVal password As String) As Boolean
         If Not fileName.EndsWith(".Encrypted") Then Return True
-        Dim ob As New RjandelM_Encryption
-        Return ob.EncryptOrDecryptFile1(fileName, fileName.Substring(0, fileName.Length - ".Encrypted".Length), RjandelM_Encryption.CryptoAction.ActionDecrypt, password)
+        Dim ob As New RijndaelManaged_Encryption
+        Return ob.EncryptOrDecryptFile1(fileName, fileName.Substring(0, fileName.Length - ".Encrypted".Length), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, password)
     End Function
 
 End Class

@@ -75,7 +75,7 @@ Partial Public Class frmMain
 
             Dim obj As New Encypt_DecryptItem
             obj.source = strSource
-            obj.Direction = RjandelM_Encryption.CryptoAction.ActionEncrypt
+            obj.Direction = RijndaelManaged_Encryption.CryptoAction.ActionEncrypt
             obj.type = "file"
             obj.up = AddressOf UpdateProgressEncrypt
             obj.Password = txtEncryptPass.Text
@@ -86,7 +86,7 @@ Partial Public Class frmMain
         Else
             Dim obj As New Encypt_DecryptItem
             obj.source = strSource
-            obj.Direction = RjandelM_Encryption.CryptoAction.ActionEncrypt
+            obj.Direction = RijndaelManaged_Encryption.CryptoAction.ActionEncrypt
             obj.type = "folder"
             obj.up = AddressOf UpdateProgressEncrypt
             obj.Password = txtEncryptPass.Text
@@ -103,40 +103,40 @@ Partial Public Class frmMain
     ''' calls itself for each subfolder with the same direction and password. Returns False when a
     ''' file in the tree failed.
     ''' </summary>
-    Private Function FolderEncryption_Decryption(ByVal folderName As String, ByVal Direction As RjandelM_Encryption.CryptoAction, ByVal Password As String) As Boolean
+    Private Function FolderEncryption_Decryption(ByVal folderName As String, ByVal Direction As RijndaelManaged_Encryption.CryptoAction, ByVal Password As String) As Boolean
 
         ' Create an instance of directory info.
         Dim di As New IO.DirectoryInfo(folderName)
         Dim fi As IO.FileInfo
         Dim dinext As IO.DirectoryInfo
-        Dim objen As RjandelM_Encryption
+        Dim objen As RijndaelManaged_Encryption
         FolderEncryption_Decryption = True
 
         ' Encrypt or decrypt the files in the directory.
         For Each fi In di.GetFiles()
-            If Direction = RjandelM_Encryption.CryptoAction.ActionEncrypt Then
+            If Direction = RijndaelManaged_Encryption.CryptoAction.ActionEncrypt Then
                 ' Files that already carry the suffix are skipped when encrypting, so running the
                 ' method twice does not produce "a.txt.Encrypted.Encrypted".
                 If fi.FullName.EndsWith(".Encrypted") Then
 
                 Else
                     Try
-                        objen = New RjandelM_Encryption
+                        objen = New RijndaelManaged_Encryption
                         ' Output is written beside the input with ".Encrypted" appended. An
                         ' exception on one file makes the result False, and the loop goes on with
                         ' the next file.
-                        objen.EncryptOrDecryptFile(fi.FullName, fi.FullName & ".Encrypted", RjandelM_Encryption.CryptoAction.ActionEncrypt, Password)
+                        objen.EncryptOrDecryptFile(fi.FullName, fi.FullName & ".Encrypted", RijndaelManaged_Encryption.CryptoAction.ActionEncrypt, Password)
                     Catch ex As Exception
                         FolderEncryption_Decryption = False
                     End Try
                 End If
             Else
-                Dim objCrypt As New RjandelM_Encryption
+                Dim objCrypt As New RijndaelManaged_Encryption
                 If fi.FullName.EndsWith(".Encrypted") Then
                     Try
                         ' The output name drops everything after the last dot. For example,
                         ' "C:\d\a.txt.Encrypted" becomes "C:\d\a.txt".
-                        Dim Result As Boolean = objCrypt.EncryptOrDecryptFile1(fi.FullName, fi.FullName.Substring(0, fi.FullName.LastIndexOf(".")), RjandelM_Encryption.CryptoAction.ActionDecrypt, Password)
+                        Dim Result As Boolean = objCrypt.EncryptOrDecryptFile1(fi.FullName, fi.FullName.Substring(0, fi.FullName.LastIndexOf(".")), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, Password)
                         ' A False result, which may come from a wrong password, stops this call and
                         ' returns False. The remaining files and subfolders of this folder are
                         ' skipped, while a parent call carries on with its other subfolders.
@@ -223,7 +223,7 @@ Partial Public Class frmMain
 
             Dim obj As New Encypt_DecryptItem
             obj.source = strSource
-            obj.Direction = RjandelM_Encryption.CryptoAction.ActionDecrypt
+            obj.Direction = RijndaelManaged_Encryption.CryptoAction.ActionDecrypt
             obj.type = "file"
             ' Decryption reports through the same UpdateProgressEncrypt callback as encryption,
             ' while this handler makes pgDecrypt and lblDecrypt visible.
@@ -236,7 +236,7 @@ Partial Public Class frmMain
         Else
             Dim obj As New Encypt_DecryptItem
             obj.source = strSource
-            obj.Direction = RjandelM_Encryption.CryptoAction.ActionDecrypt
+            obj.Direction = RijndaelManaged_Encryption.CryptoAction.ActionDecrypt
             obj.type = "folder"
             obj.up = AddressOf UpdateProgressEncrypt
             obj.Password = txtDecryptPass.Text
@@ -261,7 +261,7 @@ Partial Public Class frmMain
         Dim pg As ProgressBar = pgEncryption
         Dim lbl As Label = lblEncrypt
         Dim work As String = "Encryption"
-        If item.Direction = RjandelM_Encryption.CryptoAction.ActionDecrypt Then
+        If item.Direction = RijndaelManaged_Encryption.CryptoAction.ActionDecrypt Then
             pg = pgDecrypt
             lbl = lblDecrypt
             work = "Decryption"

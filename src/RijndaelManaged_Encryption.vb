@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Security.Cryptography
-Public Class RjandelM_Encryption
+Public Class RijndaelManaged_Encryption
 
     Private strFileToEncrypt As String
     Private strFileToDecrypt As String
