@@ -59,7 +59,7 @@ Partial Public Class frmMain
                                 ' A separate thread keeps the form responsive while the
                                 ' synchronization runs; several matching rows each get their own
                                 ' thread.
-                                Dim t As New Thread(AddressOf sy.sync5)
+                                Dim t As New Thread(AddressOf sy.Sync)
                                 t.Start()
                             End If
                         End If

@@ -549,8 +549,8 @@ Partial Public Class frmMain
             obj.up = AddressOf UpadteHotsyncUpdate
 
             ' A new Thread is not a background thread by default, so the process keeps running
-            ' until sync5 returns, even if the form is closed.
-            Dim t As New Thread(AddressOf obj.sync5)
+            ' until Sync returns, even if the form is closed.
+            Dim t As New Thread(AddressOf obj.Sync)
             t.Start()
 
 

@@ -7,7 +7,7 @@ Imports Microsoft.Win32
 Imports System.Windows.Forms
 ''' <summary>
 ''' Keeps a source and a destination folder in step, either one way or two ways. The entry point,
-''' sync5, reads the public fields and reports through the up callback.
+''' Sync, reads the public fields and reports through the up callback.
 ''' </summary>
 Public Class hotSync
     ''' <summary>
@@ -20,8 +20,8 @@ Public Class hotSync
     Public _Destination As String
     Public _action As String
     ''' <summary>
-    ''' Only the exact strings "UniDirection" and "BiDirection" are acted on by sync5. Any other
-    ''' value makes sync5 do nothing and send no status.
+    ''' Only the exact strings "UniDirection" and "BiDirection" are acted on by Sync. Any other
+    ''' value makes Sync do nothing and send no status.
     ''' </summary>
     Public _Direction As String
     Public _HotSyncDate As String
@@ -31,27 +31,26 @@ Public Class hotSync
     Public thread As Thread
     ''' <summary>
     ''' Receives this instance plus a SyncStatus value: TRANSFERRING once per source entry, ERROR on
-    ''' failures, and COMPLETE at the end of sync5.
+    ''' failures, and COMPLETE at the end of Sync.
     ''' </summary>
     Public up As UpdateStatus
-    Public Sub sync5()
+    Public Sub Sync()
         Try
-            Dim src, dst, sas As String
-            Dim yes As Boolean
-            Dim de As DirectoryInfo
-            Dim dec As Boolean
-            Dim desc As Boolean
+            Dim src, dst, subFolder As String
+            Dim nested As Boolean
+            Dim dstIsDrive As Boolean
+            Dim srcIsDrive As Boolean
             src = _source
             dst = _Destination
             ' checkdrive is true only when the path is exactly a drive root such as "E:\", so
             ' these flags tell whether each side is a whole drive.
-            dec = checkdrive(dst)
-            desc = checkdrive(src)
-            sas = ""
-            If dec And Not desc Then
+            dstIsDrive = checkdrive(dst)
+            srcIsDrive = checkdrive(src)
+            subFolder = ""
+            If dstIsDrive And Not srcIsDrive Then
                 ' Destination is a drive root and source is not, so the source folder's name is
                 ' appended below. For example "C:\Data" to "E:\" syncs into "E:\Data".
-                sas = src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
+                subFolder = src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
 
             Else
                 ' Compares the last path segments. For a drive root that segment is empty, because
@@ -60,36 +59,36 @@ Public Class hotSync
                     If _Direction = "BiDirection" Then
                         ' BiDirection with differently named folders goes through Bisync, which
                         ' nests each folder inside the other, so no name is appended here.
-                        yes = True
+                        nested = True
                     Else
                         ' UniDirection with different names copies into a subfolder named after
                         ' the source. For example "C:\Data" to "D:\Backup" becomes
                         ' "D:\Backup\Data".
-                        sas = src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
+                        subFolder = src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
                     End If
                 Else
-                    If desc And dec Then
+                    If srcIsDrive And dstIsDrive Then
                         ' Same last segment on both sides, which here means two drive roots, so
                         ' the folders are used as given.
-                        sas = ""
+                        subFolder = ""
                     Else
                         If src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1) = dst.Substring(dst.LastIndexOf(Path.DirectorySeparatorChar) + 1, dst.Length - dst.LastIndexOf(Path.DirectorySeparatorChar) - 1) Then
                             ' Same folder name on both sides, for example "C:\Data" and "D:\Data",
-                            ' so BiDirection later merges them directly with sync1.
-                            yes = False
-                            sas = ""
+                            ' so BiDirection later merges them directly with SyncBothWays.
+                            nested = False
+                            subFolder = ""
                         Else
 
 
-                            sas = src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
+                            subFolder = src.Substring(src.LastIndexOf(Path.DirectorySeparatorChar) + 1, src.Length - src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
                         End If
 
                     End If
                 End If
             End If
-            If sas = "" Then
+            If subFolder = "" Then
             Else
-                dst = dst + "\" + sas
+                dst = dst + "\" + subFolder
             End If
 
             If _Direction = "UniDirection" Then
@@ -97,24 +96,22 @@ Public Class hotSync
                 Dim d, s As DirectoryInfo
                 s = New DirectoryInfo(src)
                 d = New DirectoryInfo(dst)
-                sync2(s, d)
-                ' sync2 catches its own exceptions and returns, so COMPLETE is sent here even
-                ' after sync2 has reported ERROR.
+                SyncOneWay(s, d)
+                ' SyncOneWay catches its own exceptions and returns, so COMPLETE is sent here even
+                ' after SyncOneWay has reported ERROR.
                 up.Invoke(Me, SyncStatus.COMPLETE)
             ElseIf _Direction = "BiDirection" Then
                 Dim d, s As DirectoryInfo
-                If yes Then
+                If nested Then
 
-                    ' Despite the variable names, d holds the source and s the destination. Bisync
-                    ' receives them in source, destination order.
-                    d = New DirectoryInfo(src)
-                    s = New DirectoryInfo(dst)
-                    Bisync(d, s)
+                    s = New DirectoryInfo(src)
+                    d = New DirectoryInfo(dst)
+                    Bisync(s, d)
                     up.Invoke(Me, SyncStatus.COMPLETE)
                 Else
-                    de = New DirectoryInfo(src)
-                    s = New DirectoryInfo(dst)
-                    sync1(de, s)
+                    s = New DirectoryInfo(src)
+                    d = New DirectoryInfo(dst)
+                    SyncBothWays(s, d)
                     up.Invoke(Me, SyncStatus.COMPLETE)
                 End If
             End If
@@ -132,17 +129,17 @@ Public Class hotSync
     ''' wins, with the slack applied, and entries found on only one side are copied to the other.
     ''' Recurses into subfolders.
     ''' </summary>
-    Public Sub sync1(ByVal srcDir As DirectoryInfo, ByVal dstdir As DirectoryInfo)
+    Public Sub SyncBothWays(ByVal srcDir As DirectoryInfo, ByVal dstdir As DirectoryInfo)
         If srcDir.Exists = False Then
-            ' A missing source shows a dialog and returns without any callback. sync5 still sends
+            ' A missing source shows a dialog and returns without any callback. Sync still sends
             ' COMPLETE afterwards.
             MessageBox.Show("Source was not found", "Northwind Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Else
 
-            Dim cn1 As String
+            Dim dst As String
             Dim src As String
-            cn1 = dstdir.FullName
+            dst = dstdir.FullName
             src = srcDir.FullName
 
             If dstdir.Exists = False Then
@@ -151,33 +148,29 @@ Public Class hotSync
                 dstdir.Create()
             End If
             Try
-                Dim gg, gg1 As FileSystemInfo()
-                Dim dstMap, tempList As IDictionary
+                Dim srcItems, dstItems As FileSystemInfo()
+                Dim dstMap As IDictionary
                 Dim dstItem, item, dstMaptemp As FileSystemInfo
 
 
-                gg = srcDir.GetFileSystemInfos
-                gg1 = dstdir.GetFileSystemInfos
+                srcItems = srcDir.GetFileSystemInfos
+                dstItems = dstdir.GetFileSystemInfos
                 ' HybridDictionary built this way compares keys case-sensitively, so "a.txt" and
                 ' "A.TXT" do not match each other.
                 dstMap = New HybridDictionary()
-                tempList = New HybridDictionary()
 
                 ' Every destination entry goes into dstMap. Matched names are removed as the
                 ' source is walked, so what remains afterwards exists only in the destination.
-                For Each dstItem In gg1
+                For Each dstItem In dstItems
                     dstMap.Item(dstItem.Name) = dstItem
                 Next
-                For Each item In gg
-                    tempList.Item(item.Name) = item
-                Next
-                For Each item In gg
+                For Each item In srcItems
                     Dim dstItemFile As FileInfo
                     up.Invoke(Me, SyncStatus.TRANSFERRING)
 
 
                     If TypeOf item Is FileInfo Then
-                        Dim xxxx As Double
+                        Dim timeDiff As Double
                         Dim tstamp As Boolean = False
                         Dim tstampUpdate As Boolean = False
                         If dstMap.Contains(item.Name) = True Then
@@ -196,9 +189,9 @@ Public Class hotSync
                             ' 0 or 10 leaves the pair alone.
                             If ((diffInSeconds < 0) Or (diffInSeconds > NB_SECOND_SLACK)) Then
                                 tstampUpdate = True
-                                xxxx = diffInSeconds
+                                timeDiff = diffInSeconds
                             Else
-                                xxxx = 0
+                                timeDiff = 0
 
                             End If
 
@@ -221,21 +214,21 @@ Public Class hotSync
                                     ' Negative diff: the destination is older, so the source
                                     ' overwrites it. Positive diff above the slack: the
                                     ' destination is newer, so it is copied back over the source.
-                                    If (xxxx < 0) Then
-                                        Dim fff As FileInfo
-                                        fff = item
-                                        fff.CopyTo(cn1 + "\" + item.Name, True)
-                                    ElseIf (xxxx > 0) Then
-                                        Dim aalley As FileInfo
-                                        aalley = dstMaptemp
-                                        aalley.CopyTo(src + "\" + dstMaptemp.Name, True)
+                                    If (timeDiff < 0) Then
+                                        Dim srcFile As FileInfo
+                                        srcFile = item
+                                        srcFile.CopyTo(dst + "\" + item.Name, True)
+                                    ElseIf (timeDiff > 0) Then
+                                        Dim dstFile As FileInfo
+                                        dstFile = dstMaptemp
+                                        dstFile.CopyTo(src + "\" + dstMaptemp.Name, True)
                                     Else : End If
 
                                 End If
                                 If (tstamp = False) Then
-                                    Dim fff As FileInfo
-                                    fff = item
-                                    fff.CopyTo(cn1 + "\" + item.Name, True)
+                                    Dim srcFile As FileInfo
+                                    srcFile = item
+                                    srcFile.CopyTo(dst + "\" + item.Name, True)
                                 End If
 
 
@@ -247,7 +240,7 @@ Public Class hotSync
                         Else : End If
 
                     ElseIf TypeOf item Is DirectoryInfo Then
-                        sync1(CType(item, DirectoryInfo), New DirectoryInfo(cn1 + "\" + item.Name))
+                        SyncBothWays(CType(item, DirectoryInfo), New DirectoryInfo(dst + "\" + item.Name))
 
                         ' Removed so that the subfolder, which the recursive call has just synced,
                         ' is not copied back as destination-only.
@@ -256,23 +249,23 @@ Public Class hotSync
 
                 Next
 
-                Dim ex0 As IDictionaryEnumerator
-                ex0 = dstMap.GetEnumerator
-                Do While ex0.MoveNext
+                Dim dstOnly As IDictionaryEnumerator
+                dstOnly = dstMap.GetEnumerator
+                Do While dstOnly.MoveNext
                     Dim dstItemPair As DictionaryEntry
-                    dstItemPair = ex0.Current
+                    dstItemPair = dstOnly.Current
                     If TypeOf dstItemPair.Value Is FileInfo Then
 
-                        Dim dstItem3 As FileInfo
-                        dstItem3 = CType(dstItemPair.Value, FileInfo)
+                        Dim dstOnlyFile As FileInfo
+                        dstOnlyFile = CType(dstItemPair.Value, FileInfo)
                         Try
-                            If ((dstItem3.Attributes And FileAttributes.[ReadOnly]) <> 0) Then
+                            If ((dstOnlyFile.Attributes And FileAttributes.[ReadOnly]) <> 0) Then
 
-                                dstItem3.Attributes = dstItem3.Attributes And Not FileAttributes.[ReadOnly]
+                                dstOnlyFile.Attributes = dstOnlyFile.Attributes And Not FileAttributes.[ReadOnly]
                             End If
                             ' A file that exists only in the destination is copied into the source
                             ' folder, overwriting nothing, since no source entry has that name.
-                            dstItem3.CopyTo(src + "\" + dstItem3.Name, True)
+                            dstOnlyFile.CopyTo(src + "\" + dstOnlyFile.Name, True)
 
                         Catch ex As System.Exception
 
@@ -282,9 +275,9 @@ Public Class hotSync
                     ElseIf TypeOf dstItemPair.Value Is DirectoryInfo Then
                         If (CType(dstItemPair.Value, DirectoryInfo).Exists) Then
 
-                            ' src has no trailing separator, so CopyDir2 recreates the folder
+                            ' src has no trailing separator, so CopyDir recreates the folder
                             ' under its own name inside src.
-                            CopyDir2(CType(dstItemPair.Value, DirectoryInfo).FullName, src)
+                            CopyDir(CType(dstItemPair.Value, DirectoryInfo).FullName, src)
                         End If
                     End If
                 Loop
@@ -298,29 +291,29 @@ Public Class hotSync
     End Sub
     ''' <summary>
     ''' Copies a whole folder tree. When Dst lacks a trailing separator, Src's last segment is
-    ''' appended. For example, CopyDir2("D:\B\Sub", "C:\A") copies into "C:\A\Sub\".
+    ''' appended. For example, CopyDir("D:\B\Sub", "C:\A") copies into "C:\A\Sub\".
     ''' </summary>
-    Sub CopyDir2(ByVal Src As String, ByVal Dst As String)
+    Sub CopyDir(ByVal Src As String, ByVal Dst As String)
 
         ' When Dst already ends with the separator it is used unchanged, so the entries of Src
         ' land directly in Dst.
         If Microsoft.VisualBasic.Right(Dst, 1) <> System.IO.Path.DirectorySeparatorChar Then
 
 
-            Dim ab As String
-            ab = Src.Substring(Src.LastIndexOf(Path.DirectorySeparatorChar) + 1, Src.Length - Src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
+            Dim folderName As String
+            folderName = Src.Substring(Src.LastIndexOf(Path.DirectorySeparatorChar) + 1, Src.Length - Src.LastIndexOf(Path.DirectorySeparatorChar) - 1)
             Dst = Dst + System.IO.Path.DirectorySeparatorChar
-            Dst = Dst + ab + System.IO.Path.DirectorySeparatorChar
+            Dst = Dst + folderName + System.IO.Path.DirectorySeparatorChar
 
         End If
-        copyDir3(Src, Dst)
+        CopyDirEntries(Src, Dst)
 
     End Sub
     ''' <summary>
     ''' Recursive copy that overwrites existing files. Any exception ends the copy of the current
     ''' folder's remaining entries and sends ERROR.
     ''' </summary>
-    Private Sub copyDir3(ByVal Src As String, ByVal Dst As String)
+    Private Sub CopyDirEntries(ByVal Src As String, ByVal Dst As String)
         Dim Files() As String
 
         ' Get Files & Copy
@@ -339,7 +332,7 @@ Public Class hotSync
             For Each Element As String In Files
                 ' Sub Directories
                 If System.IO.Directory.Exists(Element) Then
-                    copyDir3(Element, Dst + System.IO.Path.GetFileName(Element))
+                    CopyDirEntries(Element, Dst + System.IO.Path.GetFileName(Element))
 
                 Else
                     ' Files in Directory
@@ -376,10 +369,10 @@ Public Class hotSync
     ''' more than 15 seconds. Destination-only entries are left untouched. Returns 1, or -1 after
     ''' sending ERROR.
     ''' </summary>
-    Private Function sync2(ByVal srcDir As DirectoryInfo, ByVal dstdir As DirectoryInfo)
+    Private Function SyncOneWay(ByVal srcDir As DirectoryInfo, ByVal dstdir As DirectoryInfo)
         Try
             Dim dstdirname As String
-            Dim gg, gg1 As FileSystemInfo()
+            Dim srcItems, dstItems As FileSystemInfo()
             Dim dstMap As IDictionary
             Dim dstItem, item As FileSystemInfo
 
@@ -390,17 +383,17 @@ Public Class hotSync
                 dstdir.Create()
             End If
 
-            gg = srcDir.GetFileSystemInfos
-            gg1 = dstdir.GetFileSystemInfos
+            srcItems = srcDir.GetFileSystemInfos
+            dstItems = dstdir.GetFileSystemInfos
 
             dstMap = New HybridDictionary()
 
-            For Each dstItem In gg1
+            For Each dstItem In dstItems
                 dstMap.Item(dstItem.Name) = dstItem
             Next
 
 
-            For Each item In gg
+            For Each item In srcItems
                 Dim dstItemFile As FileInfo
                 up.Invoke(Me, SyncStatus.TRANSFERRING)
 
@@ -412,8 +405,8 @@ Public Class hotSync
                         dstItem = dstMap.Item(item.Name)
 
                         Dim diffInSeconds As Double = dstItem.LastWriteTimeUtc.Subtract(item.LastWriteTimeUtc).TotalSeconds
-                        ' Same test as in sync1, but every out-of-tolerance case copies source to
-                        ' destination.
+                        ' Same test as in SyncBothWays, but every out-of-tolerance case copies
+                        ' source to destination.
                         If ((diffInSeconds < 0) Or (diffInSeconds > NB_SECOND_SLACK)) Then
                             tstampUpdate = True
                         End If
@@ -438,7 +431,7 @@ Public Class hotSync
                         End Try
                     Else : End If
                 ElseIf TypeOf item Is DirectoryInfo Then
-                    sync2(CType(item, DirectoryInfo), New DirectoryInfo(dstdirname + "\" + item.Name))
+                    SyncOneWay(CType(item, DirectoryInfo), New DirectoryInfo(dstdirname + "\" + item.Name))
                     ' Remains from the shared matching pattern. dstMap is not read after this
                     ' loop.
                     dstMap.Remove(item.Name)
@@ -456,7 +449,7 @@ Public Class hotSync
     End Function
 
     ''' <summary>
-    ''' Two passes of bisync1 nest each folder inside the other. For example, "C:\Data" with
+    ''' Two passes of BisyncPass nest each folder inside the other. For example, "C:\Data" with
     ''' "D:\Backup" merges C:\Data with D:\Backup\Data, then D:\Backup with C:\Data\Backup.
     ''' </summary>
     Public Sub Bisync(ByVal srcDir1 As DirectoryInfo, ByVal dstdir1 As DirectoryInfo)
@@ -465,60 +458,56 @@ Public Class hotSync
 
         Else
             Dim s, d As String
-            Dim it As DirectoryInfo
-            Dim sas, das As String
+            Dim passDst As DirectoryInfo
+            Dim srcName, dstName As String
             d = dstdir1.FullName
             s = srcDir1.FullName
-            sas = s.Substring(s.LastIndexOf(Path.DirectorySeparatorChar) + 1, s.Length - s.LastIndexOf(Path.DirectorySeparatorChar) - 1)
-            das = d.Substring(d.LastIndexOf(Path.DirectorySeparatorChar) + 1, d.Length - d.LastIndexOf(Path.DirectorySeparatorChar) - 1)
-            Dim dda As DirectoryInfo = New DirectoryInfo(s)
-            it = New DirectoryInfo(d + "\" + sas)
+            srcName = s.Substring(s.LastIndexOf(Path.DirectorySeparatorChar) + 1, s.Length - s.LastIndexOf(Path.DirectorySeparatorChar) - 1)
+            dstName = d.Substring(d.LastIndexOf(Path.DirectorySeparatorChar) + 1, d.Length - d.LastIndexOf(Path.DirectorySeparatorChar) - 1)
+            Dim passSrc As DirectoryInfo = New DirectoryInfo(s)
+            passDst = New DirectoryInfo(d + "\" + srcName)
 
-            ' das is passed as the skip name, so C:\Data\Backup, the second pass's target, is not
-            ' walked in the first pass.
-            bisync1(dda, it, das)
-            dda = New DirectoryInfo(d)
-            it = New DirectoryInfo(s + "\" + das)
-            ' sas is the skip name here, which keeps the first pass's target D:\Backup\Data out of
-            ' this pass.
-            bisync1(dda, it, sas)
+            ' dstName is passed as the skip name, so C:\Data\Backup, the second pass's target, is
+            ' not walked in the first pass.
+            BisyncPass(passSrc, passDst, dstName)
+            passSrc = New DirectoryInfo(d)
+            passDst = New DirectoryInfo(s + "\" + dstName)
+            ' srcName is the skip name here, which keeps the first pass's target D:\Backup\Data out
+            ' of this pass.
+            BisyncPass(passSrc, passDst, srcName)
         End If
     End Sub
 
     ''' <summary>
-    ''' Same merge rules as sync1, except that a top-level subfolder named sa is skipped, and
-    ''' failures send ERROR without a dialog.
+    ''' Same merge rules as SyncBothWays, except that a top-level subfolder named skipName is
+    ''' skipped, and failures send ERROR without a dialog.
     ''' </summary>
-    Public Sub bisync1(ByVal srcDir As DirectoryInfo, ByVal dstdir As DirectoryInfo, ByVal sa As String)
+    Public Sub BisyncPass(ByVal srcDir As DirectoryInfo, ByVal dstdir As DirectoryInfo, ByVal skipName As String)
         If srcDir.Exists = False Then
             MessageBox.Show("Source was not found", "Northwind Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Else
 
-            Dim cn1 As String
+            Dim dst As String
             Dim src As String
-            cn1 = dstdir.FullName
+            dst = dstdir.FullName
             src = srcDir.FullName
             If dstdir.Exists = False Then
                 dstdir.Create()
             End If
             Try
-                Dim gg, gg1 As FileSystemInfo()
-                Dim dstMap, tempList As IDictionary
+                Dim srcItems, dstItems As FileSystemInfo()
+                Dim dstMap As IDictionary
                 Dim dstItem, item, dstMaptemp As FileSystemInfo
 
-                gg = srcDir.GetFileSystemInfos
-                gg1 = dstdir.GetFileSystemInfos
+                srcItems = srcDir.GetFileSystemInfos
+                dstItems = dstdir.GetFileSystemInfos
                 dstMap = New HybridDictionary()
-                tempList = New HybridDictionary()
 
-                For Each dstItem In gg1
+                For Each dstItem In dstItems
                     dstMap.Item(dstItem.Name) = dstItem
                 Next
-                For Each item In gg
-                    tempList.Item(item.Name) = item
-                Next
-                For Each item In gg
+                For Each item In srcItems
                     Dim dstItemFile As FileInfo
 
                     up.Invoke(Me, SyncStatus.TRANSFERRING)
@@ -529,7 +518,7 @@ Public Class hotSync
                     Application.DoEvents()
 
                     If TypeOf item Is FileInfo Then
-                        Dim xxxx As Double
+                        Dim timeDiff As Double
                         Dim tstamp As Boolean = False
                         Dim tstampUpdate As Boolean = False
                         If dstMap.Contains(item.Name) = True Then
@@ -544,9 +533,9 @@ Public Class hotSync
 
                             If ((diffInSeconds < 0) Or (diffInSeconds > NB_SECOND_SLACK)) Then
                                 tstampUpdate = True
-                                xxxx = diffInSeconds
+                                timeDiff = diffInSeconds
                             Else
-                                xxxx = 0
+                                timeDiff = 0
 
                             End If
 
@@ -562,21 +551,21 @@ Public Class hotSync
                                 End If
                                 If (tstamp) And (tstampUpdate) Then
 
-                                    If (xxxx < 0) Then
-                                        Dim fff As FileInfo
-                                        fff = item
-                                        fff.CopyTo(cn1 + "\" + item.Name, True)
-                                    ElseIf (xxxx > 0) Then
-                                        Dim aalley As FileInfo
-                                        aalley = dstMaptemp
-                                        aalley.CopyTo(src + "\" + dstMaptemp.Name, True)
+                                    If (timeDiff < 0) Then
+                                        Dim srcFile As FileInfo
+                                        srcFile = item
+                                        srcFile.CopyTo(dst + "\" + item.Name, True)
+                                    ElseIf (timeDiff > 0) Then
+                                        Dim dstFile As FileInfo
+                                        dstFile = dstMaptemp
+                                        dstFile.CopyTo(src + "\" + dstMaptemp.Name, True)
                                     Else : End If
 
                                 End If
                                 If (tstamp = False) Then
-                                    Dim fff As FileInfo
-                                    fff = item
-                                    fff.CopyTo(cn1 + "\" + item.Name, True)
+                                    Dim srcFile As FileInfo
+                                    srcFile = item
+                                    srcFile.CopyTo(dst + "\" + item.Name, True)
                                 End If
 
 
@@ -590,31 +579,31 @@ Public Class hotSync
                         ' The skipped folder is still removed from dstMap so it is not copied
                         ' back. Recursive calls pass "" to every subfolder, so the skip applies
                         ' only at the top level.
-                        If item.Name = sa Then
+                        If item.Name = skipName Then
                             dstMap.Remove(item.Name)
                         Else
-                            bisync1(CType(item, DirectoryInfo), New DirectoryInfo(cn1 + "\" + item.Name), "")
+                            BisyncPass(CType(item, DirectoryInfo), New DirectoryInfo(dst + "\" + item.Name), "")
                             dstMap.Remove(item.Name)
                         End If
                     End If
 
                 Next
 
-                Dim ex0 As IDictionaryEnumerator
-                ex0 = dstMap.GetEnumerator
-                Do While ex0.MoveNext
+                Dim dstOnly As IDictionaryEnumerator
+                dstOnly = dstMap.GetEnumerator
+                Do While dstOnly.MoveNext
                     Dim dstItemPair As DictionaryEntry
-                    dstItemPair = ex0.Current
+                    dstItemPair = dstOnly.Current
                     If TypeOf dstItemPair.Value Is FileInfo Then
 
-                        Dim dstItem3 As FileInfo
-                        dstItem3 = CType(dstItemPair.Value, FileInfo)
+                        Dim dstOnlyFile As FileInfo
+                        dstOnlyFile = CType(dstItemPair.Value, FileInfo)
                         Try
-                            If ((dstItem3.Attributes And FileAttributes.[ReadOnly]) <> 0) Then
+                            If ((dstOnlyFile.Attributes And FileAttributes.[ReadOnly]) <> 0) Then
 
-                                dstItem3.Attributes = dstItem3.Attributes And Not FileAttributes.[ReadOnly]
+                                dstOnlyFile.Attributes = dstOnlyFile.Attributes And Not FileAttributes.[ReadOnly]
                             End If
-                            dstItem3.CopyTo(src + "\" + dstItem3.Name, True)
+                            dstOnlyFile.CopyTo(src + "\" + dstOnlyFile.Name, True)
 
                         Catch ex As System.Exception
                             up.Invoke(Me, SyncStatus.ERROR)
@@ -622,9 +611,9 @@ Public Class hotSync
                     ElseIf TypeOf dstItemPair.Value Is DirectoryInfo Then
                         If (CType(dstItemPair.Value, DirectoryInfo).Exists) Then
 
-                            ' src has no trailing separator, so CopyDir2 recreates the folder
+                            ' src has no trailing separator, so CopyDir recreates the folder
                             ' under its own name inside src.
-                            CopyDir2(CType(dstItemPair.Value, DirectoryInfo).FullName, src)
+                            CopyDir(CType(dstItemPair.Value, DirectoryInfo).FullName, src)
                         End If
                     End If
                 Loop
