@@ -85,7 +85,7 @@ Partial Public Class frmMain
                 Exit Sub
             Else
                 ' Sub-item 5 of the selected list item holds the item's path.
-                SourcePath = DirectCast(expLvQuickSource, ListView).SelectedItems(0).SubItems(5).Text
+                SourcePath = expLvQuickSource.SelectedItems(0).SubItems(5).Text
             End If
         Else
             If expTreeQuickSource.SelectedItem.IsNetworkDrive = True Then
@@ -209,14 +209,6 @@ Partial Public Class frmMain
     ''' deleted jobs disappear.
     ''' </summary>
     Private Sub FillTask()
-        Dim t As New DateTimePicker
-        Dim tim As String
-        tim = t.Value.TimeOfDay.Minutes.ToString
-        If Val(tim) < 10 Then
-            tim = t.Value.TimeOfDay.Hours.ToString & ":0" & t.Value.TimeOfDay.Minutes.ToString
-        Else
-            tim = t.Value.TimeOfDay.Hours.ToString & ":" & t.Value.TimeOfDay.Minutes.ToString
-        End If
         Dim cmd As New SQLiteCommand
         cmd.Connection = cn
         cmd.CommandType = CommandType.Text
@@ -390,10 +382,6 @@ Partial Public Class frmMain
     ''' run time and saves the job through AddnewSchedule.
     ''' </summary>
     Private Sub CmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdAdd.Click
-        Dim asynchronous As DateTime
-        Dim tomorrow As DateTime
-        Dim afterMonth As DateTime
-        Dim afterdays As DateTime
         If TxtBackSource.Text = "" Then
             MessageBox.Show("Please select a backup source", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -404,8 +392,6 @@ Partial Public Class frmMain
             MessageBox.Show("Please select different source and destination", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        Dim rundate As String
-        Dim runtime As String
         Dim rundat As String = ""
         Dim source As String
         Dim destination As String
@@ -431,19 +417,17 @@ Partial Public Class frmMain
                 Exit Sub
             End If
             Weekdays = cmbWeekdays.Text
-            Dim yy As Integer
+            Dim chosenDay As Integer
             ' The combo index is compared with DayOfWeek, where Sunday is 0.
-            yy = cmbWeekdays.SelectedIndex
-            Dim xx As Integer = DateTime.Now.Date.DayOfWeek
-            ' A later weekday this week runs in yy - xx days, e.g. Wednesday (3) to index 5 is 2
-            ' days; the same or an earlier weekday moves to next week, e.g. index 1 gives 1 - 3 +
-            ' 7 = 5 days.
-            If yy > xx Then
-                asynchronous = DateTime.Now.Date
-                rundat = asynchronous.AddDays(cmbWeekdays.SelectedIndex - DateTime.Now.Date.DayOfWeek)
+            chosenDay = cmbWeekdays.SelectedIndex
+            Dim currentDay As Integer = DateTime.Now.Date.DayOfWeek
+            ' A later weekday this week runs in chosenDay - currentDay days, e.g. Wednesday (3) to
+            ' index 5 is 2 days; the same or an earlier weekday moves to next week, e.g. index 1
+            ' gives 1 - 3 + 7 = 5 days.
+            If chosenDay > currentDay Then
+                rundat = DateTime.Now.Date.AddDays(cmbWeekdays.SelectedIndex - DateTime.Now.Date.DayOfWeek)
             Else
-                tomorrow = DateTime.Now.Date
-                rundat = tomorrow.AddDays(cmbWeekdays.SelectedIndex - DateTime.Now.Date.DayOfWeek + 7)
+                rundat = DateTime.Now.Date.AddDays(cmbWeekdays.SelectedIndex - DateTime.Now.Date.DayOfWeek + 7)
             End If
         ElseIf radMonthly.Checked = True Then
             frequency = "Month"
@@ -454,13 +438,11 @@ Partial Public Class frmMain
             ' A day already past this month moves to next month, e.g. today the 20th and day 5:
             ' the 1st of next month, then 5 - 1 = 4 days on, giving the 5th of next month.
             If DateTime.Now.Date.Day > CDbl(cmbMonthly.Text) Then
-                afterMonth = DateTime.Now.Date.AddDays(1 - DateTime.Now.Date.Day).AddMonths(1)
-                rundat = afterMonth.AddDays(CInt(cmbMonthly.Text) - 1)
+                rundat = DateTime.Now.Date.AddDays(1 - DateTime.Now.Date.Day).AddMonths(1).AddDays(CInt(cmbMonthly.Text) - 1)
             Else
                 ' Day not yet passed stays in this month, e.g. today the 10th and day 25 gives 15
                 ' days ahead.
-                asynchronous = DateTime.Now.Date
-                rundat = asynchronous.AddDays(CInt(cmbMonthly.Text) - DateTime.Now.Date.Day)
+                rundat = DateTime.Now.Date.AddDays(CInt(cmbMonthly.Text) - DateTime.Now.Date.Day)
             End If
             monthly = cmbMonthly.Text
         ElseIf radSelDay.Checked = True Then
@@ -469,8 +451,7 @@ Partial Public Class frmMain
                 MessageBox.Show("Plese select days", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             ElseIf DateTime.Now.TimeOfDay > dtpTime.Value.TimeOfDay Then
-                afterdays = DateTime.Now.Date
-                rundat = afterdays.AddDays(CInt(cmbday.Text))
+                rundat = DateTime.Now.Date.AddDays(CInt(cmbday.Text))
             Else
                 rundat = DateTime.Now.Date
             End If

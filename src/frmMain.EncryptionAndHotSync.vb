@@ -136,7 +136,7 @@ Partial Public Class frmMain
                     Try
                         ' The output name drops everything after the last dot. For example,
                         ' "C:\d\a.txt.Encrypted" becomes "C:\d\a.txt".
-                        Dim Result As Boolean = objCrypt.EncryptOrDecryptFile1(fi.FullName, fi.FullName.Substring(0, fi.FullName.LastIndexOf(".")), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, Password)
+                        Dim Result As Boolean = objCrypt.TryEncryptOrDecryptFile(fi.FullName, fi.FullName.Substring(0, fi.FullName.LastIndexOf(".")), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, Password)
                         ' A False result, which may come from a wrong password, stops this call and
                         ' returns False. The remaining files and subfolders of this folder are
                         ' skipped, while a parent call carries on with its other subfolders.
@@ -384,9 +384,9 @@ Partial Public Class frmMain
         Cmd.Parameters.AddWithValue("@source", TxtSyncSource.Text)
         Cmd.Parameters.AddWithValue("@destination", TxtSyncDEst.Text)
         Cmd.Parameters.AddWithValue("@direction", Direction)
-        ' GetNetID runs here, before the Try. It opens and closes cn on its own and never throws,
+        ' GetNextID runs here, before the Try. It opens and closes cn on its own and never throws,
         ' so cn is closed again when the Try below reopens it.
-        Cmd.Parameters.AddWithValue("@id", CStr(GetNetID()))
+        Cmd.Parameters.AddWithValue("@id", CStr(GetNextID()))
         Cmd.Parameters.AddWithValue("@action", Action)
         Cmd.Parameters.AddWithValue("@hotsyncdate", schDate)
         Cmd.Parameters.AddWithValue("@hotsynctime", SchTime)
@@ -485,13 +485,12 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Returns the highest stored id plus one. For example, ids 1, 2 and 5 give 6.
     ''' </summary>
-    Private Function GetNetID() As Integer
+    Private Function GetNextID() As Integer
         Dim iVal As Integer
 
         Dim cmd As New SQLiteCommand
         cmd.Connection = cn
         cmd.CommandType = CommandType.Text
-        cmd.Connection = cn
         Try
             If cn.State = ConnectionState.Closed Then cn.Open()
             cmd.CommandText = "select max(id)from tbl_hotsync"

@@ -53,7 +53,6 @@ Partial Public Class frmMain
             hotkeyID = 0
         End If
     End Sub
-    Dim resources1 As New ComponentResourceManager(GetType(frmMain))
     Public Sub New()
 
         ' This call is required by the designer.
@@ -76,10 +75,10 @@ Partial Public Class frmMain
 
             ' dbcc_size must hold the marshalled size of the structure, which Marshal.SizeOf
             ' supplies.
-            notificationFilter.dbcc_size = (devBroadcastDeviceInterfaceSize)
-            notificationFilter.dbcc_devicetype = (Win32.DBT_DEVTYP_DEVICEINTERFACE)
+            notificationFilter.dbcc_size = devBroadcastDeviceInterfaceSize
+            notificationFilter.dbcc_devicetype = Win32.DBT_DEVTYP_DEVICEINTERFACE
             notificationFilter.dbcc_reserved = 0
-            notificationFilter.dbcc_classguid = (Win32.GUID_IO_MEDIA_ARRIVAL)
+            notificationFilter.dbcc_classguid = Win32.GUID_IO_MEDIA_ARRIVAL
             pointerToDeviceNotification = Marshal.AllocHGlobal(devBroadcastDeviceInterfaceSize)
             Marshal.StructureToPtr(notificationFilter, pointerToDeviceNotification, True)
             ' Zero tells RegisterDeviceNotification that the recipient is a window handle, not a
@@ -87,9 +86,6 @@ Partial Public Class frmMain
             Const DEVICE_NOTIFY_WINDOW_HANDLE As Integer = 0
             Dim deviceNotificationHandle As IntPtr = Win32.RegisterDeviceNotification(Me.Handle, pointerToDeviceNotification, DEVICE_NOTIFY_WINDOW_HANDLE)
             Marshal.PtrToStructure(pointerToDeviceNotification, notificationFilter)
-            Dim RegistrationHandle As Int32 = deviceNotificationHandle.ToInt32
-            If RegistrationHandle = IntPtr.Zero.ToInt32 Then
-            End If
         Catch ex As Exception
         Finally
             Marshal.FreeHGlobal(pointerToDeviceNotification)
@@ -106,12 +102,12 @@ Partial Public Class frmMain
         ' &H312 is WM_HOTKEY, which Windows posts to this handle when the combination registered
         ' in RegisterGlobalHotKey is pressed.
         If m.Msg = &H312 Then
-            Me.Invoke(New ShowForm(AddressOf showform1))
+            Me.Invoke(New ShowForm(AddressOf RestoreForm))
         End If
         MyBase.WndProc(m)
     End Sub
     ''' <summary>
-    ''' Opacity 0, Visible False and the minimised state together hide the window; showform1
+    ''' Opacity 0, Visible False and the minimised state together hide the window; RestoreForm
     ''' reverses each of these.
     ''' </summary>
     Private Sub HideForm()
@@ -126,7 +122,7 @@ Partial Public Class frmMain
     ''' Returns the window to its start page by showing pnlmain and hiding every other panel, then
     ''' makes the window visible in the normal state.
     ''' </summary>
-    Private Sub showform1()
+    Private Sub RestoreForm()
         pnlmain.Visible = True
         pnlBackup.Visible = False
         pnlEncryption.Visible = False
@@ -185,7 +181,7 @@ Partial Public Class frmMain
                     diskname = New String(dbdMediaDisk.dbcc_name, 0, charCount)
                     ' Any device-interface arrival of the registered class shows the window;
                     ' diskname plays no part in the choice.
-                    Me.Invoke(New ShowForm(AddressOf showform1))
+                    Me.Invoke(New ShowForm(AddressOf RestoreForm))
                 End If
 
             ElseIf wParam = Win32.DBT_DEVICEQUERYREMOVE Then
@@ -204,7 +200,7 @@ Partial Public Class frmMain
                     diskname = New String(dbdMediaDisk.dbcc_name, 0, charCount)
 
                     ' A completed removal hides the window through HideForm, which matches the
-                    ' ShowForm delegate signature like showform1.
+                    ' ShowForm delegate signature like RestoreForm.
                     Me.Invoke(New ShowForm(AddressOf HideForm))
                 End If
             End If

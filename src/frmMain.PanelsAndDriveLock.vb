@@ -11,7 +11,7 @@ Partial Public Class frmMain
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim drv As System.IO.DriveInfo
 
-        Me.RegisterGlobalHotKey(Keys.F7, 3)
+        Me.RegisterGlobalHotKey(Keys.F7, MOD_ALT Or MOD_CONTROL)
 
         dtpTime.Value = DateTime.Now
 
@@ -291,8 +291,6 @@ Partial Public Class frmMain
         End If
         Dim envPath As String
         envPath = System.Environment.SystemDirectory
-        Dim flaglock As Boolean
-        flaglock = False
         envPath = envPath.Substring(0, 1)
         Dim lockDriveLetter As String
         lockDriveLetter = lstdrive.SelectedItems(0).ToString
@@ -338,12 +336,11 @@ Partial Public Class frmMain
             MessageBox.Show("Password and confirmed password is not same", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        Dim StrDriveLetter As String = ".{645FF040-5081-101B-9F08-00AA002F954E}"
         If radNone.Checked = True Then
-            Dim lladvn As New Lock
-            Dim blllckNew As Boolean
-            blllckNew = lladvn.LockDisk(lockDriveLetter, Txtpass.Text)
-            If blllckNew = True Then
+            Dim plainLock As New Lock
+            Dim plainLocked As Boolean
+            plainLocked = plainLock.LockDisk(lockDriveLetter, Txtpass.Text)
+            If plainLocked = True Then
                 MessageBox.Show("Locked successfully", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Txtpass.Text = ""
                 TxtConPass.Text = ""
@@ -354,10 +351,10 @@ Partial Public Class frmMain
             End If
             Exit Sub
         End If
-        Dim lladvnnen As New Lock
-        Dim bllNew As Boolean
-        bllNew = lladvnnen.LockDiskWithEncyption(lockDriveLetter, Txtpass.Text, "RijndaelManaged")
-        If bllNew = True Then
+        Dim encryptedLock As New Lock
+        Dim encryptedLocked As Boolean
+        encryptedLocked = encryptedLock.LockDiskWithEncyption(lockDriveLetter, Txtpass.Text, "RijndaelManaged")
+        If encryptedLocked = True Then
             MessageBox.Show("Locked successfully", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Txtpass.Text = ""
             TxtConPass.Text = ""
@@ -426,14 +423,13 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        Dim StrDriveLetter As String = ".{645FF040-5081-101B-9F08-00AA002F954E}"
         Dim flag As Boolean
         flag = False
-        If System.IO.Directory.Exists(lockDriveLetter & ":\recycler" & StrDriveLetter) = True Then
+        If System.IO.Directory.Exists(lockDriveLetter & ":\recycler" & Lock.LOCK_SUFFIX) = True Then
             flag = True
         ElseIf System.IO.Directory.Exists(lockDriveLetter & ":\recycler") = True Then
             flag = True
-        ElseIf System.IO.Directory.Exists(lockDriveLetter & ":\~~bp~~" & StrDriveLetter) = True Then
+        ElseIf System.IO.Directory.Exists(lockDriveLetter & ":\~~bp~~" & Lock.LOCK_SUFFIX) = True Then
             flag = True
         ElseIf System.IO.Directory.Exists(lockDriveLetter & ":\~~bp~~") = True Then
             flag = True
@@ -450,16 +446,16 @@ Partial Public Class frmMain
             txtConfirmPass1.Text = ""
         Else
             Dim strFolderLocation As String
-            If System.IO.File.Exists(lockDriveLetter & ":\recycler" & StrDriveLetter & "\~~bp~~" & StrDriveLetter & "\pF\p") Then
-                strFolderLocation = lockDriveLetter & ":\recycler" & StrDriveLetter & "\~~bp~~" & StrDriveLetter & "\pF\p"
-            ElseIf System.IO.File.Exists(lockDriveLetter & ":\~~bp~~" & StrDriveLetter & "\pF\p") Then
-                strFolderLocation = lockDriveLetter & ":\~~bp~~" & StrDriveLetter & "\pF\p"
+            If System.IO.File.Exists(lockDriveLetter & ":\recycler" & Lock.LOCK_SUFFIX & "\~~bp~~" & Lock.LOCK_SUFFIX & "\pF\p") Then
+                strFolderLocation = lockDriveLetter & ":\recycler" & Lock.LOCK_SUFFIX & "\~~bp~~" & Lock.LOCK_SUFFIX & "\pF\p"
+            ElseIf System.IO.File.Exists(lockDriveLetter & ":\~~bp~~" & Lock.LOCK_SUFFIX & "\pF\p") Then
+                strFolderLocation = lockDriveLetter & ":\~~bp~~" & Lock.LOCK_SUFFIX & "\pF\p"
             ElseIf System.IO.File.Exists(lockDriveLetter & ":\recycler\~~bp~~" & "\pF\p") Then
                 strFolderLocation = lockDriveLetter & ":\recycler\~~bp~~" & "\pF\p"
             ElseIf System.IO.File.Exists(lockDriveLetter & ":\~~bp~~" & "\pF\p") Then
                 strFolderLocation = lockDriveLetter & ":\~~bp~~" & "\pF\p"
-            ElseIf System.IO.File.Exists(lockDriveLetter & ":\recycler\~~bp~~" & StrDriveLetter & "\pF\p") Then
-                strFolderLocation = lockDriveLetter & ":\recycler\~~bp~~" & StrDriveLetter & "\pF\p"
+            ElseIf System.IO.File.Exists(lockDriveLetter & ":\recycler\~~bp~~" & Lock.LOCK_SUFFIX & "\pF\p") Then
+                strFolderLocation = lockDriveLetter & ":\recycler\~~bp~~" & Lock.LOCK_SUFFIX & "\pF\p"
             Else
                 strFolderLocation = ""
             End If
@@ -490,20 +486,20 @@ Partial Public Class frmMain
 
             Dim flagUnlock As Boolean
             If strtype = "NONE" Then
-                Dim ullckTempd As New Unlock
-                flagUnlock = ullckTempd.UnLockDisk(lockDriveLetter)
+                Dim unlocker As New Unlock
+                flagUnlock = unlocker.UnLockDisk(lockDriveLetter)
                 If flagUnlock = False Then
-                    flagUnlock = ullckTempd.UnLockDisk(lockDriveLetter)
+                    flagUnlock = unlocker.UnLockDisk(lockDriveLetter)
                 End If
             ElseIf strtype = "RijndaelManaged" Then
-                Dim ullckTempd As New Unlock
-                flagUnlock = ullckTempd.UnLockDiskWithEncryption(lockDriveLetter, txtPass1.Text, strtype)
+                Dim unlocker As New Unlock
+                flagUnlock = unlocker.UnLockDiskWithEncryption(lockDriveLetter, txtPass1.Text, strtype)
             ElseIf strtype = "DESCryptoServiceProvider" Then
-                Dim ullckTempd As New Unlock
-                flagUnlock = ullckTempd.UnLockDiskWithEncryption(lockDriveLetter, txtPass1.Text, strtype)
+                Dim unlocker As New Unlock
+                flagUnlock = unlocker.UnLockDiskWithEncryption(lockDriveLetter, txtPass1.Text, strtype)
             Else
-                Dim ullckTempd As New Unlock
-                flagUnlock = ullckTempd.UnLockDisk(lockDriveLetter)
+                Dim unlocker As New Unlock
+                flagUnlock = unlocker.UnLockDisk(lockDriveLetter)
             End If
 
             If flagUnlock = True Then
