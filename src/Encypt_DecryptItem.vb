@@ -30,11 +30,11 @@ Public Class Encypt_DecryptItem
             Try
                 If Direction = RijndaelManaged_Encryption.CryptoAction.ActionEncrypt Then
 
-                    done = e.EncryptOrDecryptFile1(source, source + ".Encrypted", Direction, Password)
+                    done = e.TryEncryptOrDecryptFile(source, source + ".Encrypted", Direction, Password)
 
                 Else
 
-                    done = e.EncryptOrDecryptFile1(source, source.Substring(0, source.LastIndexOf(".")), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, Password)
+                    done = e.TryEncryptOrDecryptFile(source, source.Substring(0, source.LastIndexOf(".")), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, Password)
 
                 End If
             Catch ex As Exception
@@ -55,14 +55,14 @@ Public Class Encypt_DecryptItem
         End Try
     End Sub
     Private Function FolderEncryption_Decryption(ByVal folderName As String, ByVal Direction As RijndaelManaged_Encryption.CryptoAction, ByVal Password As String) As Boolean
-        Dim strFolderDir As New DirectoryInfo(folderName)
+        Dim folder As New DirectoryInfo(folderName)
         FolderEncryption_Decryption = True
-        For Each fl As FileInfo In strFolderDir.GetFiles()
+        For Each fl As FileInfo In folder.GetFiles()
             If Direction = RijndaelManaged_Encryption.CryptoAction.ActionEncrypt Then
                 If fl.FullName.EndsWith(".Encrypted") Then Continue For
                 Try
                     Dim ob As New RijndaelManaged_Encryption
-                    If Not ob.EncryptOrDecryptFile1(fl.FullName, fl.FullName + ".Encrypted", RijndaelManaged_Encryption.CryptoAction.ActionEncrypt, Password) Then FolderEncryption_Decryption = False
+                    If Not ob.TryEncryptOrDecryptFile(fl.FullName, fl.FullName + ".Encrypted", RijndaelManaged_Encryption.CryptoAction.ActionEncrypt, Password) Then FolderEncryption_Decryption = False
                 Catch ex As Exception
                     FolderEncryption_Decryption = False
                 End Try
@@ -73,7 +73,7 @@ Public Class Encypt_DecryptItem
                 End If
                 Try
 
-                    Dim b As Boolean = ob.EncryptOrDecryptFile1(fl.FullName, fl.FullName.Substring(0, fl.FullName.LastIndexOf(".")), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, Password)
+                    Dim b As Boolean = ob.TryEncryptOrDecryptFile(fl.FullName, fl.FullName.Substring(0, fl.FullName.LastIndexOf(".")), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, Password)
                     If Not b Then
                         Return False
                     End If
@@ -83,7 +83,7 @@ Public Class Encypt_DecryptItem
 
             End If
         Next fl
-        For Each subDir As DirectoryInfo In strFolderDir.GetDirectories()
+        For Each subDir As DirectoryInfo In folder.GetDirectories()
             If Not FolderEncryption_Decryption(subDir.FullName, Direction, Password) Then FolderEncryption_Decryption = False
         Next subDir
     End Function

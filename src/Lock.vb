@@ -73,7 +73,7 @@ Public Class Lock
 
     Private Function EncryptFile(ByVal fileName As String, ByVal password As String) As Boolean
         Dim ob As New RijndaelManaged_Encryption
-        Return ob.EncryptOrDecryptFile1(fileName, fileName & ".Encrypted", RijndaelManaged_Encryption.CryptoAction.ActionEncrypt, password)
+        Return ob.TryEncryptOrDecryptFile(fileName, fileName & ".Encrypted", RijndaelManaged_Encryption.CryptoAction.ActionEncrypt, password)
     End Function
 
 End Class

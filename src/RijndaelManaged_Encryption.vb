@@ -83,7 +83,6 @@ Public Class RijndaelManaged_Encryption
 
             ' Declare variables for buffering data
             Dim bytBuffer() As Byte
-            Dim lngBytesProcessed As Long = 0
             Dim intBytesInCurrentBlock As Integer
 
             ' Encryption stream
@@ -130,14 +129,6 @@ Public Class RijndaelManaged_Encryption
                 Dim fi As New FileInfo(strInputFile)
 
                 fi.Delete()
-            End If
-
-            Dim strCompleted As String = vbCrLf
-
-            If Direction = CryptoAction.ActionEncrypt Then
-
-            Else
-
             End If
         Catch ex As Exception When Err.Number = 53
             MessageBox.Show("Please check to make sure the path and filenameare correct and if the file exists.", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -164,7 +155,7 @@ Public Class RijndaelManaged_Encryption
 
     End Sub
 
-    Function EncryptOrDecryptFile1(ByVal strInputFile As String, _
+    Function TryEncryptOrDecryptFile(ByVal strInputFile As String, _
                                   ByVal strOutputFile As String, _
                                   ByVal Direction As CryptoAction, ByVal Pass As String) As Boolean
 
@@ -182,7 +173,6 @@ Public Class RijndaelManaged_Encryption
 
             ' Declare variables for buffering data
             Dim bytBuffer() As Byte
-            Dim lngBytesProcessed As Long = 0
             Dim intBytesInCurrentBlock As Integer
 
             ' Encryption stream
@@ -230,14 +220,6 @@ Public Class RijndaelManaged_Encryption
                 Dim fi As New FileInfo(strInputFile)
 
                 fi.Delete()
-            End If
-
-            Dim strCompleted As String = vbCrLf
-
-            If Direction = CryptoAction.ActionEncrypt Then
-
-            Else
-
             End If
         Catch ex As Exception When Err.Number = 53
             MessageBox.Show("Please check to make sure the path and filenameare correct and if the file exists.", "Prominent Pro Backup", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -78,7 +78,7 @@ Public Class Unlock
     Private Function DecryptFile(ByVal fileName As String, ByVal password As String) As Boolean
         If Not fileName.EndsWith(".Encrypted") Then Return True
         Dim ob As New RijndaelManaged_Encryption
-        Return ob.EncryptOrDecryptFile1(fileName, fileName.Substring(0, fileName.Length - ".Encrypted".Length), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, password)
+        Return ob.TryEncryptOrDecryptFile(fileName, fileName.Substring(0, fileName.Length - ".Encrypted".Length), RijndaelManaged_Encryption.CryptoAction.ActionDecrypt, password)
     End Function
 
 End Class
