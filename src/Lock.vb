@@ -19,7 +19,8 @@ Public Class Lock
 
     Public Function LockDiskWithEncyption(ByVal driveLetter As String, ByVal password As String, ByVal algorithm As String) As Boolean
         Try
-            ' The files are encrypted through RijndaelManaged_Encryption, the project's only file cipher.
+            ' The files are encrypted through RijndaelManaged_Encryption, the project's only file
+            ' cipher.
             Dim moved As List(Of String) = LockDrive(driveLetter, password, algorithm)
             If moved Is Nothing Then Return False
             For Each entry As String In moved

@@ -17,8 +17,8 @@ Public Class Unlock
 
     Public Function UnLockDiskWithEncryption(ByVal driveLetter As String, ByVal password As String, ByVal algorithm As String) As Boolean
         Try
-            ' Lock encrypts with RijndaelManaged_Encryption, the project's only file cipher, so both
-            ' names the handler passes are decrypted through it.
+            ' Lock encrypts with RijndaelManaged_Encryption, the project's only file cipher, so
+            ' both names the handler passes are decrypted through it.
             Dim lockFolder As String = FindLockFolder(driveLetter)
             If lockFolder = "" Then Return False
             ' Decrypt in the lock folder first, so a failure leaves the drive locked
