@@ -84,7 +84,7 @@ Partial Public Class frmMain
             ' Zero tells RegisterDeviceNotification that the recipient is a window handle, not a
             ' service status handle.
             Const DEVICE_NOTIFY_WINDOW_HANDLE As Integer = 0
-            Dim deviceNotificationHandle As IntPtr = Win32.RegisterDeviceNotification(Me.Handle, pointerToDeviceNotification, DEVICE_NOTIFY_WINDOW_HANDLE)
+            Win32.RegisterDeviceNotification(Me.Handle, pointerToDeviceNotification, DEVICE_NOTIFY_WINDOW_HANDLE)
             Marshal.PtrToStructure(pointerToDeviceNotification, notificationFilter)
         Catch ex As Exception
         Finally
